@@ -1,0 +1,407 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class DescriptiveStats
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(DescriptiveStats))
+        Me.InputGroup = New System.Windows.Forms.GroupBox
+        Me.EndYear = New System.Windows.Forms.TextBox
+        Me.EndYearLabel = New System.Windows.Forms.Label
+        Me.StartYear = New System.Windows.Forms.TextBox
+        Me.StartYearLabel = New System.Windows.Forms.Label
+        Me.Variables = New System.Windows.Forms.TextBox
+        Me.VariablesLabel = New System.Windows.Forms.Label
+        Me.StartRow = New System.Windows.Forms.TextBox
+        Me.InputFile = New System.Windows.Forms.TextBox
+        Me.InputFileBrowse = New System.Windows.Forms.Button
+        Me.StartRowLabel = New System.Windows.Forms.Label
+        Me.InputFileLabel = New System.Windows.Forms.Label
+        Me.OutputGroup = New System.Windows.Forms.GroupBox
+        Me.OutputHeader = New System.Windows.Forms.TextBox
+        Me.OutputHeaderLabel = New System.Windows.Forms.Label
+        Me.OutputFile = New System.Windows.Forms.TextBox
+        Me.OutputFileBrowse = New System.Windows.Forms.Button
+        Me.OutputFileLabel = New System.Windows.Forms.Label
+        Me.OutputStatisticsGroup = New System.Windows.Forms.GroupBox
+        Me.OutputStatistics = New System.Windows.Forms.TextBox
+        Me.RunButton = New System.Windows.Forms.Button
+        Me.StatusLabel = New System.Windows.Forms.Label
+        Me.ZeroPercentLabel = New System.Windows.Forms.Label
+        Me.RunProgress = New System.Windows.Forms.ProgressBar
+        Me.HundredPercentLabel = New System.Windows.Forms.Label
+        Me.EntryError = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.BackgroundRun = New System.ComponentModel.BackgroundWorker
+        Me.DendroToolsHelp = New System.Windows.Forms.HelpProvider
+        Me.InputGroup.SuspendLayout()
+        Me.OutputGroup.SuspendLayout()
+        Me.OutputStatisticsGroup.SuspendLayout()
+        CType(Me.EntryError, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'InputGroup
+        '
+        Me.InputGroup.BackColor = System.Drawing.Color.Transparent
+        Me.InputGroup.Controls.Add(Me.EndYear)
+        Me.InputGroup.Controls.Add(Me.EndYearLabel)
+        Me.InputGroup.Controls.Add(Me.StartYear)
+        Me.InputGroup.Controls.Add(Me.StartYearLabel)
+        Me.InputGroup.Controls.Add(Me.Variables)
+        Me.InputGroup.Controls.Add(Me.VariablesLabel)
+        Me.InputGroup.Controls.Add(Me.StartRow)
+        Me.InputGroup.Controls.Add(Me.InputFile)
+        Me.InputGroup.Controls.Add(Me.InputFileBrowse)
+        Me.InputGroup.Controls.Add(Me.StartRowLabel)
+        Me.InputGroup.Controls.Add(Me.InputFileLabel)
+        Me.InputGroup.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InputGroup.ForeColor = System.Drawing.Color.White
+        Me.InputGroup.Location = New System.Drawing.Point(8, 9)
+        Me.InputGroup.Name = "InputGroup"
+        Me.InputGroup.Size = New System.Drawing.Size(536, 123)
+        Me.InputGroup.TabIndex = 1
+        Me.InputGroup.TabStop = False
+        Me.InputGroup.Text = "Input Data"
+        '
+        'EndYear
+        '
+        Me.EndYear.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.EndYear.Location = New System.Drawing.Point(334, 91)
+        Me.EndYear.Name = "EndYear"
+        Me.EndYear.Size = New System.Drawing.Size(57, 22)
+        Me.EndYear.TabIndex = 5
+        '
+        'EndYearLabel
+        '
+        Me.EndYearLabel.AutoSize = True
+        Me.EndYearLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.EndYearLabel.Location = New System.Drawing.Point(263, 94)
+        Me.EndYearLabel.Name = "EndYearLabel"
+        Me.EndYearLabel.Size = New System.Drawing.Size(65, 16)
+        Me.EndYearLabel.TabIndex = 23
+        Me.EndYearLabel.Text = "End Year:"
+        '
+        'StartYear
+        '
+        Me.StartYear.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StartYear.Location = New System.Drawing.Point(334, 59)
+        Me.StartYear.Name = "StartYear"
+        Me.StartYear.Size = New System.Drawing.Size(57, 22)
+        Me.StartYear.TabIndex = 4
+        '
+        'StartYearLabel
+        '
+        Me.StartYearLabel.AutoSize = True
+        Me.StartYearLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StartYearLabel.Location = New System.Drawing.Point(258, 62)
+        Me.StartYearLabel.Name = "StartYearLabel"
+        Me.StartYearLabel.Size = New System.Drawing.Size(70, 16)
+        Me.StartYearLabel.TabIndex = 22
+        Me.StartYearLabel.Text = "Start Year:"
+        '
+        'Variables
+        '
+        Me.Variables.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Variables.Location = New System.Drawing.Point(140, 91)
+        Me.Variables.Name = "Variables"
+        Me.Variables.Size = New System.Drawing.Size(57, 22)
+        Me.Variables.TabIndex = 3
+        '
+        'VariablesLabel
+        '
+        Me.VariablesLabel.AutoSize = True
+        Me.VariablesLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.VariablesLabel.Location = New System.Drawing.Point(6, 94)
+        Me.VariablesLabel.Name = "VariablesLabel"
+        Me.VariablesLabel.Size = New System.Drawing.Size(128, 16)
+        Me.VariablesLabel.TabIndex = 19
+        Me.VariablesLabel.Text = "Number of Variables:"
+        '
+        'StartRow
+        '
+        Me.StartRow.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StartRow.Location = New System.Drawing.Point(140, 59)
+        Me.StartRow.Name = "StartRow"
+        Me.StartRow.Size = New System.Drawing.Size(57, 22)
+        Me.StartRow.TabIndex = 2
+        '
+        'InputFile
+        '
+        Me.InputFile.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InputFile.Location = New System.Drawing.Point(98, 27)
+        Me.InputFile.Name = "InputFile"
+        Me.InputFile.ReadOnly = True
+        Me.InputFile.Size = New System.Drawing.Size(302, 22)
+        Me.InputFile.TabIndex = 3
+        Me.InputFile.TabStop = False
+        '
+        'InputFileBrowse
+        '
+        Me.InputFileBrowse.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InputFileBrowse.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.InputFileBrowse.Location = New System.Drawing.Point(406, 25)
+        Me.InputFileBrowse.Name = "InputFileBrowse"
+        Me.InputFileBrowse.Size = New System.Drawing.Size(120, 27)
+        Me.InputFileBrowse.TabIndex = 1
+        Me.InputFileBrowse.Text = "Browse..."
+        Me.InputFileBrowse.UseVisualStyleBackColor = True
+        '
+        'StartRowLabel
+        '
+        Me.StartRowLabel.AutoSize = True
+        Me.StartRowLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StartRowLabel.Location = New System.Drawing.Point(6, 62)
+        Me.StartRowLabel.Name = "StartRowLabel"
+        Me.StartRowLabel.Size = New System.Drawing.Size(69, 16)
+        Me.StartRowLabel.TabIndex = 1
+        Me.StartRowLabel.Text = "Start Row:"
+        '
+        'InputFileLabel
+        '
+        Me.InputFileLabel.AutoSize = True
+        Me.InputFileLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InputFileLabel.Location = New System.Drawing.Point(6, 30)
+        Me.InputFileLabel.Name = "InputFileLabel"
+        Me.InputFileLabel.Size = New System.Drawing.Size(33, 16)
+        Me.InputFileLabel.TabIndex = 0
+        Me.InputFileLabel.Text = "File:"
+        '
+        'OutputGroup
+        '
+        Me.OutputGroup.BackColor = System.Drawing.Color.Transparent
+        Me.OutputGroup.Controls.Add(Me.OutputHeader)
+        Me.OutputGroup.Controls.Add(Me.OutputHeaderLabel)
+        Me.OutputGroup.Controls.Add(Me.OutputFile)
+        Me.OutputGroup.Controls.Add(Me.OutputFileBrowse)
+        Me.OutputGroup.Controls.Add(Me.OutputFileLabel)
+        Me.OutputGroup.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputGroup.ForeColor = System.Drawing.Color.White
+        Me.OutputGroup.Location = New System.Drawing.Point(8, 138)
+        Me.OutputGroup.Name = "OutputGroup"
+        Me.OutputGroup.Size = New System.Drawing.Size(536, 92)
+        Me.OutputGroup.TabIndex = 2
+        Me.OutputGroup.TabStop = False
+        Me.OutputGroup.Text = "Output Data"
+        '
+        'OutputHeader
+        '
+        Me.OutputHeader.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputHeader.Location = New System.Drawing.Point(98, 61)
+        Me.OutputHeader.Name = "OutputHeader"
+        Me.OutputHeader.Size = New System.Drawing.Size(302, 22)
+        Me.OutputHeader.TabIndex = 2
+        '
+        'OutputHeaderLabel
+        '
+        Me.OutputHeaderLabel.AutoSize = True
+        Me.OutputHeaderLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputHeaderLabel.Location = New System.Drawing.Point(6, 64)
+        Me.OutputHeaderLabel.Name = "OutputHeaderLabel"
+        Me.OutputHeaderLabel.Size = New System.Drawing.Size(53, 16)
+        Me.OutputHeaderLabel.TabIndex = 7
+        Me.OutputHeaderLabel.Text = "Header:"
+        '
+        'OutputFile
+        '
+        Me.OutputFile.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputFile.Location = New System.Drawing.Point(98, 27)
+        Me.OutputFile.Name = "OutputFile"
+        Me.OutputFile.ReadOnly = True
+        Me.OutputFile.Size = New System.Drawing.Size(302, 22)
+        Me.OutputFile.TabIndex = 6
+        Me.OutputFile.TabStop = False
+        '
+        'OutputFileBrowse
+        '
+        Me.OutputFileBrowse.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputFileBrowse.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.OutputFileBrowse.Location = New System.Drawing.Point(406, 25)
+        Me.OutputFileBrowse.Name = "OutputFileBrowse"
+        Me.OutputFileBrowse.Size = New System.Drawing.Size(120, 27)
+        Me.OutputFileBrowse.TabIndex = 1
+        Me.OutputFileBrowse.Text = "Browse..."
+        Me.OutputFileBrowse.UseVisualStyleBackColor = True
+        '
+        'OutputFileLabel
+        '
+        Me.OutputFileLabel.AutoSize = True
+        Me.OutputFileLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputFileLabel.Location = New System.Drawing.Point(6, 30)
+        Me.OutputFileLabel.Name = "OutputFileLabel"
+        Me.OutputFileLabel.Size = New System.Drawing.Size(33, 16)
+        Me.OutputFileLabel.TabIndex = 4
+        Me.OutputFileLabel.Text = "File:"
+        '
+        'OutputStatisticsGroup
+        '
+        Me.OutputStatisticsGroup.BackColor = System.Drawing.Color.Transparent
+        Me.OutputStatisticsGroup.Controls.Add(Me.OutputStatistics)
+        Me.OutputStatisticsGroup.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputStatisticsGroup.ForeColor = System.Drawing.Color.White
+        Me.OutputStatisticsGroup.Location = New System.Drawing.Point(8, 236)
+        Me.OutputStatisticsGroup.Name = "OutputStatisticsGroup"
+        Me.OutputStatisticsGroup.Size = New System.Drawing.Size(536, 279)
+        Me.OutputStatisticsGroup.TabIndex = 4
+        Me.OutputStatisticsGroup.TabStop = False
+        Me.OutputStatisticsGroup.Text = "Output Statistics"
+        '
+        'OutputStatistics
+        '
+        Me.OutputStatistics.BackColor = System.Drawing.Color.DimGray
+        Me.OutputStatistics.Font = New System.Drawing.Font("Lucida Console", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputStatistics.ForeColor = System.Drawing.Color.White
+        Me.OutputStatistics.Location = New System.Drawing.Point(11, 24)
+        Me.OutputStatistics.Multiline = True
+        Me.OutputStatistics.Name = "OutputStatistics"
+        Me.OutputStatistics.ReadOnly = True
+        Me.OutputStatistics.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.OutputStatistics.Size = New System.Drawing.Size(514, 243)
+        Me.OutputStatistics.TabIndex = 1
+        Me.OutputStatistics.TabStop = False
+        Me.OutputStatistics.WordWrap = False
+        '
+        'RunButton
+        '
+        Me.RunButton.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RunButton.Location = New System.Drawing.Point(216, 525)
+        Me.RunButton.Name = "RunButton"
+        Me.RunButton.Size = New System.Drawing.Size(120, 27)
+        Me.RunButton.TabIndex = 3
+        Me.RunButton.Text = "Run"
+        Me.RunButton.UseVisualStyleBackColor = True
+        '
+        'StatusLabel
+        '
+        Me.StatusLabel.AutoSize = True
+        Me.StatusLabel.BackColor = System.Drawing.Color.Transparent
+        Me.StatusLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StatusLabel.ForeColor = System.Drawing.Color.White
+        Me.StatusLabel.Location = New System.Drawing.Point(11, 597)
+        Me.StatusLabel.Name = "StatusLabel"
+        Me.StatusLabel.Size = New System.Drawing.Size(95, 16)
+        Me.StatusLabel.TabIndex = 50
+        Me.StatusLabel.Text = "Status:  Ready"
+        '
+        'ZeroPercentLabel
+        '
+        Me.ZeroPercentLabel.AutoSize = True
+        Me.ZeroPercentLabel.BackColor = System.Drawing.Color.Transparent
+        Me.ZeroPercentLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ZeroPercentLabel.ForeColor = System.Drawing.Color.White
+        Me.ZeroPercentLabel.Location = New System.Drawing.Point(11, 567)
+        Me.ZeroPercentLabel.Name = "ZeroPercentLabel"
+        Me.ZeroPercentLabel.Size = New System.Drawing.Size(27, 16)
+        Me.ZeroPercentLabel.TabIndex = 48
+        Me.ZeroPercentLabel.Text = "0%"
+        '
+        'RunProgress
+        '
+        Me.RunProgress.Location = New System.Drawing.Point(44, 562)
+        Me.RunProgress.Name = "RunProgress"
+        Me.RunProgress.Size = New System.Drawing.Size(453, 27)
+        Me.RunProgress.Style = System.Windows.Forms.ProgressBarStyle.Continuous
+        Me.RunProgress.TabIndex = 47
+        '
+        'HundredPercentLabel
+        '
+        Me.HundredPercentLabel.AutoSize = True
+        Me.HundredPercentLabel.BackColor = System.Drawing.Color.Transparent
+        Me.HundredPercentLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.HundredPercentLabel.ForeColor = System.Drawing.Color.White
+        Me.HundredPercentLabel.Location = New System.Drawing.Point(503, 567)
+        Me.HundredPercentLabel.Name = "HundredPercentLabel"
+        Me.HundredPercentLabel.Size = New System.Drawing.Size(41, 16)
+        Me.HundredPercentLabel.TabIndex = 49
+        Me.HundredPercentLabel.Text = "100%"
+        '
+        'EntryError
+        '
+        Me.EntryError.ContainerControl = Me
+        '
+        'BackgroundRun
+        '
+        Me.BackgroundRun.WorkerReportsProgress = True
+        '
+        'DescriptiveStats
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScroll = True
+        Me.BackColor = System.Drawing.Color.DimGray
+        Me.ClientSize = New System.Drawing.Size(553, 618)
+        Me.Controls.Add(Me.StatusLabel)
+        Me.Controls.Add(Me.ZeroPercentLabel)
+        Me.Controls.Add(Me.RunProgress)
+        Me.Controls.Add(Me.HundredPercentLabel)
+        Me.Controls.Add(Me.RunButton)
+        Me.Controls.Add(Me.OutputStatisticsGroup)
+        Me.Controls.Add(Me.OutputGroup)
+        Me.Controls.Add(Me.InputGroup)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.DendroToolsHelp.SetHelpKeyword(Me, "descriptivestats.html")
+        Me.DendroToolsHelp.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.Topic)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "DescriptiveStats"
+        Me.DendroToolsHelp.SetShowHelp(Me, True)
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Descriptive Statistics"
+        Me.InputGroup.ResumeLayout(False)
+        Me.InputGroup.PerformLayout()
+        Me.OutputGroup.ResumeLayout(False)
+        Me.OutputGroup.PerformLayout()
+        Me.OutputStatisticsGroup.ResumeLayout(False)
+        Me.OutputStatisticsGroup.PerformLayout()
+        CType(Me.EntryError, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents InputGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents Variables As System.Windows.Forms.TextBox
+    Friend WithEvents VariablesLabel As System.Windows.Forms.Label
+    Friend WithEvents StartRow As System.Windows.Forms.TextBox
+    Friend WithEvents InputFile As System.Windows.Forms.TextBox
+    Friend WithEvents InputFileBrowse As System.Windows.Forms.Button
+    Friend WithEvents StartRowLabel As System.Windows.Forms.Label
+    Friend WithEvents InputFileLabel As System.Windows.Forms.Label
+    Friend WithEvents OutputGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents OutputHeader As System.Windows.Forms.TextBox
+    Friend WithEvents OutputHeaderLabel As System.Windows.Forms.Label
+    Friend WithEvents OutputFile As System.Windows.Forms.TextBox
+    Friend WithEvents OutputFileBrowse As System.Windows.Forms.Button
+    Friend WithEvents OutputFileLabel As System.Windows.Forms.Label
+    Friend WithEvents OutputStatisticsGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents OutputStatistics As System.Windows.Forms.TextBox
+    Friend WithEvents RunButton As System.Windows.Forms.Button
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents ZeroPercentLabel As System.Windows.Forms.Label
+    Friend WithEvents RunProgress As System.Windows.Forms.ProgressBar
+    Friend WithEvents HundredPercentLabel As System.Windows.Forms.Label
+    Friend WithEvents EntryError As System.Windows.Forms.ErrorProvider
+    Friend WithEvents BackgroundRun As System.ComponentModel.BackgroundWorker
+    Friend WithEvents EndYear As System.Windows.Forms.TextBox
+    Friend WithEvents EndYearLabel As System.Windows.Forms.Label
+    Friend WithEvents StartYear As System.Windows.Forms.TextBox
+    Friend WithEvents StartYearLabel As System.Windows.Forms.Label
+    Friend WithEvents DendroToolsHelp As System.Windows.Forms.HelpProvider
+End Class

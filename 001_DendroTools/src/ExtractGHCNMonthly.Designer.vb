@@ -1,0 +1,425 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ExtractGHCNMonthly
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ExtractGHCNMonthly))
+        Me.InputGroup = New System.Windows.Forms.GroupBox()
+        Me.PrecipData = New System.Windows.Forms.RadioButton()
+        Me.TempData = New System.Windows.Forms.RadioButton()
+        Me.DataTypeLabel = New System.Windows.Forms.Label()
+        Me.StationNumber = New System.Windows.Forms.TextBox()
+        Me.StationNumberLabel = New System.Windows.Forms.Label()
+        Me.StartRow = New System.Windows.Forms.TextBox()
+        Me.InputFile = New System.Windows.Forms.TextBox()
+        Me.InputFileBrowse = New System.Windows.Forms.Button()
+        Me.StartRowLabel = New System.Windows.Forms.Label()
+        Me.InputFileLabel = New System.Windows.Forms.Label()
+        Me.OutputGroup = New System.Windows.Forms.GroupBox()
+        Me.OutputUnits3 = New System.Windows.Forms.RadioButton()
+        Me.OutputUnits2 = New System.Windows.Forms.RadioButton()
+        Me.OutputUnits1 = New System.Windows.Forms.RadioButton()
+        Me.UnitsLabel = New System.Windows.Forms.Label()
+        Me.OutputHeader = New System.Windows.Forms.TextBox()
+        Me.OutputHeaderLabel = New System.Windows.Forms.Label()
+        Me.OutputFile = New System.Windows.Forms.TextBox()
+        Me.OutputFileBrowse = New System.Windows.Forms.Button()
+        Me.OutputFileLabel = New System.Windows.Forms.Label()
+        Me.StatusLabel = New System.Windows.Forms.Label()
+        Me.ZeroPercentLabel = New System.Windows.Forms.Label()
+        Me.RunProgress = New System.Windows.Forms.ProgressBar()
+        Me.HundredPercentLabel = New System.Windows.Forms.Label()
+        Me.RunButton = New System.Windows.Forms.Button()
+        Me.BackgroundRun = New System.ComponentModel.BackgroundWorker()
+        Me.EntryError = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.DendroToolsHelp = New System.Windows.Forms.HelpProvider()
+        Me.InputGroup.SuspendLayout()
+        Me.OutputGroup.SuspendLayout()
+        CType(Me.EntryError, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'InputGroup
+        '
+        Me.InputGroup.BackColor = System.Drawing.Color.Transparent
+        Me.InputGroup.Controls.Add(Me.PrecipData)
+        Me.InputGroup.Controls.Add(Me.TempData)
+        Me.InputGroup.Controls.Add(Me.DataTypeLabel)
+        Me.InputGroup.Controls.Add(Me.StationNumber)
+        Me.InputGroup.Controls.Add(Me.StationNumberLabel)
+        Me.InputGroup.Controls.Add(Me.StartRow)
+        Me.InputGroup.Controls.Add(Me.InputFile)
+        Me.InputGroup.Controls.Add(Me.InputFileBrowse)
+        Me.InputGroup.Controls.Add(Me.StartRowLabel)
+        Me.InputGroup.Controls.Add(Me.InputFileLabel)
+        Me.InputGroup.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InputGroup.ForeColor = System.Drawing.Color.White
+        Me.InputGroup.Location = New System.Drawing.Point(8, 9)
+        Me.InputGroup.Name = "InputGroup"
+        Me.InputGroup.Size = New System.Drawing.Size(536, 159)
+        Me.InputGroup.TabIndex = 1
+        Me.InputGroup.TabStop = False
+        Me.InputGroup.Text = "Input Data"
+        '
+        'PrecipData
+        '
+        Me.PrecipData.AutoSize = True
+        Me.PrecipData.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.PrecipData.Location = New System.Drawing.Point(217, 125)
+        Me.PrecipData.Name = "PrecipData"
+        Me.PrecipData.Size = New System.Drawing.Size(98, 20)
+        Me.PrecipData.TabIndex = 5
+        Me.PrecipData.Text = "Precipitation"
+        Me.PrecipData.UseVisualStyleBackColor = True
+        '
+        'TempData
+        '
+        Me.TempData.AutoSize = True
+        Me.TempData.Checked = True
+        Me.TempData.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TempData.Location = New System.Drawing.Point(114, 125)
+        Me.TempData.Name = "TempData"
+        Me.TempData.Size = New System.Drawing.Size(97, 20)
+        Me.TempData.TabIndex = 4
+        Me.TempData.TabStop = True
+        Me.TempData.Text = "Temperature"
+        Me.TempData.UseVisualStyleBackColor = True
+        '
+        'DataTypeLabel
+        '
+        Me.DataTypeLabel.AutoSize = True
+        Me.DataTypeLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DataTypeLabel.Location = New System.Drawing.Point(6, 127)
+        Me.DataTypeLabel.Name = "DataTypeLabel"
+        Me.DataTypeLabel.Size = New System.Drawing.Size(70, 16)
+        Me.DataTypeLabel.TabIndex = 6
+        Me.DataTypeLabel.Text = "Data Type:"
+        '
+        'StationNumber
+        '
+        Me.StationNumber.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StationNumber.Location = New System.Drawing.Point(114, 92)
+        Me.StationNumber.Name = "StationNumber"
+        Me.StationNumber.Size = New System.Drawing.Size(176, 22)
+        Me.StationNumber.TabIndex = 3
+        '
+        'StationNumberLabel
+        '
+        Me.StationNumberLabel.AutoSize = True
+        Me.StationNumberLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StationNumberLabel.Location = New System.Drawing.Point(6, 95)
+        Me.StationNumberLabel.Name = "StationNumberLabel"
+        Me.StationNumberLabel.Size = New System.Drawing.Size(102, 16)
+        Me.StationNumberLabel.TabIndex = 4
+        Me.StationNumberLabel.Text = "Station Number:"
+        '
+        'StartRow
+        '
+        Me.StartRow.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StartRow.Location = New System.Drawing.Point(114, 59)
+        Me.StartRow.Name = "StartRow"
+        Me.StartRow.Size = New System.Drawing.Size(57, 22)
+        Me.StartRow.TabIndex = 2
+        '
+        'InputFile
+        '
+        Me.InputFile.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InputFile.Location = New System.Drawing.Point(114, 27)
+        Me.InputFile.Name = "InputFile"
+        Me.InputFile.ReadOnly = True
+        Me.InputFile.Size = New System.Drawing.Size(286, 22)
+        Me.InputFile.TabIndex = 3
+        Me.InputFile.TabStop = False
+        '
+        'InputFileBrowse
+        '
+        Me.InputFileBrowse.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InputFileBrowse.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.InputFileBrowse.Location = New System.Drawing.Point(406, 25)
+        Me.InputFileBrowse.Name = "InputFileBrowse"
+        Me.InputFileBrowse.Size = New System.Drawing.Size(120, 27)
+        Me.InputFileBrowse.TabIndex = 1
+        Me.InputFileBrowse.Text = "Browse..."
+        Me.InputFileBrowse.UseVisualStyleBackColor = True
+        '
+        'StartRowLabel
+        '
+        Me.StartRowLabel.AutoSize = True
+        Me.StartRowLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StartRowLabel.Location = New System.Drawing.Point(6, 62)
+        Me.StartRowLabel.Name = "StartRowLabel"
+        Me.StartRowLabel.Size = New System.Drawing.Size(69, 16)
+        Me.StartRowLabel.TabIndex = 1
+        Me.StartRowLabel.Text = "Start Row:"
+        '
+        'InputFileLabel
+        '
+        Me.InputFileLabel.AutoSize = True
+        Me.InputFileLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InputFileLabel.Location = New System.Drawing.Point(6, 30)
+        Me.InputFileLabel.Name = "InputFileLabel"
+        Me.InputFileLabel.Size = New System.Drawing.Size(33, 16)
+        Me.InputFileLabel.TabIndex = 0
+        Me.InputFileLabel.Text = "File:"
+        '
+        'OutputGroup
+        '
+        Me.OutputGroup.BackColor = System.Drawing.Color.Transparent
+        Me.OutputGroup.Controls.Add(Me.OutputUnits3)
+        Me.OutputGroup.Controls.Add(Me.OutputUnits2)
+        Me.OutputGroup.Controls.Add(Me.OutputUnits1)
+        Me.OutputGroup.Controls.Add(Me.UnitsLabel)
+        Me.OutputGroup.Controls.Add(Me.OutputHeader)
+        Me.OutputGroup.Controls.Add(Me.OutputHeaderLabel)
+        Me.OutputGroup.Controls.Add(Me.OutputFile)
+        Me.OutputGroup.Controls.Add(Me.OutputFileBrowse)
+        Me.OutputGroup.Controls.Add(Me.OutputFileLabel)
+        Me.OutputGroup.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputGroup.ForeColor = System.Drawing.Color.White
+        Me.OutputGroup.Location = New System.Drawing.Point(8, 174)
+        Me.OutputGroup.Name = "OutputGroup"
+        Me.OutputGroup.Size = New System.Drawing.Size(536, 130)
+        Me.OutputGroup.TabIndex = 2
+        Me.OutputGroup.TabStop = False
+        Me.OutputGroup.Text = "Output Data"
+        '
+        'OutputUnits3
+        '
+        Me.OutputUnits3.AutoSize = True
+        Me.OutputUnits3.Enabled = False
+        Me.OutputUnits3.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputUnits3.Location = New System.Drawing.Point(254, 26)
+        Me.OutputUnits3.Name = "OutputUnits3"
+        Me.OutputUnits3.Size = New System.Drawing.Size(48, 20)
+        Me.OutputUnits3.TabIndex = 3
+        Me.OutputUnits3.Text = "mm"
+        Me.OutputUnits3.UseVisualStyleBackColor = True
+        Me.OutputUnits3.Visible = False
+        '
+        'OutputUnits2
+        '
+        Me.OutputUnits2.AutoSize = True
+        Me.OutputUnits2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputUnits2.Location = New System.Drawing.Point(184, 26)
+        Me.OutputUnits2.Name = "OutputUnits2"
+        Me.OutputUnits2.Size = New System.Drawing.Size(44, 20)
+        Me.OutputUnits2.TabIndex = 2
+        Me.OutputUnits2.Text = "cm"
+        Me.OutputUnits2.UseVisualStyleBackColor = True
+        '
+        'OutputUnits1
+        '
+        Me.OutputUnits1.AutoSize = True
+        Me.OutputUnits1.Checked = True
+        Me.OutputUnits1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputUnits1.Location = New System.Drawing.Point(114, 26)
+        Me.OutputUnits1.Name = "OutputUnits1"
+        Me.OutputUnits1.Size = New System.Drawing.Size(64, 20)
+        Me.OutputUnits1.TabIndex = 1
+        Me.OutputUnits1.TabStop = True
+        Me.OutputUnits1.Text = "inches"
+        Me.OutputUnits1.UseVisualStyleBackColor = True
+        '
+        'UnitsLabel
+        '
+        Me.UnitsLabel.AutoSize = True
+        Me.UnitsLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.UnitsLabel.Location = New System.Drawing.Point(6, 28)
+        Me.UnitsLabel.Name = "UnitsLabel"
+        Me.UnitsLabel.Size = New System.Drawing.Size(42, 16)
+        Me.UnitsLabel.TabIndex = 8
+        Me.UnitsLabel.Text = "Units:"
+        '
+        'OutputHeader
+        '
+        Me.OutputHeader.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputHeader.Location = New System.Drawing.Point(114, 92)
+        Me.OutputHeader.Name = "OutputHeader"
+        Me.OutputHeader.Size = New System.Drawing.Size(286, 22)
+        Me.OutputHeader.TabIndex = 5
+        '
+        'OutputHeaderLabel
+        '
+        Me.OutputHeaderLabel.AutoSize = True
+        Me.OutputHeaderLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputHeaderLabel.Location = New System.Drawing.Point(6, 95)
+        Me.OutputHeaderLabel.Name = "OutputHeaderLabel"
+        Me.OutputHeaderLabel.Size = New System.Drawing.Size(53, 16)
+        Me.OutputHeaderLabel.TabIndex = 7
+        Me.OutputHeaderLabel.Text = "Header:"
+        '
+        'OutputFile
+        '
+        Me.OutputFile.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputFile.Location = New System.Drawing.Point(114, 58)
+        Me.OutputFile.Name = "OutputFile"
+        Me.OutputFile.ReadOnly = True
+        Me.OutputFile.Size = New System.Drawing.Size(286, 22)
+        Me.OutputFile.TabIndex = 6
+        Me.OutputFile.TabStop = False
+        '
+        'OutputFileBrowse
+        '
+        Me.OutputFileBrowse.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputFileBrowse.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.OutputFileBrowse.Location = New System.Drawing.Point(406, 56)
+        Me.OutputFileBrowse.Name = "OutputFileBrowse"
+        Me.OutputFileBrowse.Size = New System.Drawing.Size(120, 27)
+        Me.OutputFileBrowse.TabIndex = 4
+        Me.OutputFileBrowse.Text = "Browse..."
+        Me.OutputFileBrowse.UseVisualStyleBackColor = True
+        '
+        'OutputFileLabel
+        '
+        Me.OutputFileLabel.AutoSize = True
+        Me.OutputFileLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputFileLabel.Location = New System.Drawing.Point(6, 61)
+        Me.OutputFileLabel.Name = "OutputFileLabel"
+        Me.OutputFileLabel.Size = New System.Drawing.Size(33, 16)
+        Me.OutputFileLabel.TabIndex = 4
+        Me.OutputFileLabel.Text = "File:"
+        '
+        'StatusLabel
+        '
+        Me.StatusLabel.AutoSize = True
+        Me.StatusLabel.BackColor = System.Drawing.Color.Transparent
+        Me.StatusLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StatusLabel.ForeColor = System.Drawing.Color.White
+        Me.StatusLabel.Location = New System.Drawing.Point(12, 381)
+        Me.StatusLabel.Name = "StatusLabel"
+        Me.StatusLabel.Size = New System.Drawing.Size(95, 16)
+        Me.StatusLabel.TabIndex = 70
+        Me.StatusLabel.Text = "Status:  Ready"
+        '
+        'ZeroPercentLabel
+        '
+        Me.ZeroPercentLabel.AutoSize = True
+        Me.ZeroPercentLabel.BackColor = System.Drawing.Color.Transparent
+        Me.ZeroPercentLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ZeroPercentLabel.ForeColor = System.Drawing.Color.White
+        Me.ZeroPercentLabel.Location = New System.Drawing.Point(12, 352)
+        Me.ZeroPercentLabel.Name = "ZeroPercentLabel"
+        Me.ZeroPercentLabel.Size = New System.Drawing.Size(27, 16)
+        Me.ZeroPercentLabel.TabIndex = 68
+        Me.ZeroPercentLabel.Text = "0%"
+        '
+        'RunProgress
+        '
+        Me.RunProgress.Location = New System.Drawing.Point(45, 347)
+        Me.RunProgress.Name = "RunProgress"
+        Me.RunProgress.Size = New System.Drawing.Size(453, 27)
+        Me.RunProgress.Style = System.Windows.Forms.ProgressBarStyle.Continuous
+        Me.RunProgress.TabIndex = 67
+        '
+        'HundredPercentLabel
+        '
+        Me.HundredPercentLabel.AutoSize = True
+        Me.HundredPercentLabel.BackColor = System.Drawing.Color.Transparent
+        Me.HundredPercentLabel.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.HundredPercentLabel.ForeColor = System.Drawing.Color.White
+        Me.HundredPercentLabel.Location = New System.Drawing.Point(504, 352)
+        Me.HundredPercentLabel.Name = "HundredPercentLabel"
+        Me.HundredPercentLabel.Size = New System.Drawing.Size(41, 16)
+        Me.HundredPercentLabel.TabIndex = 69
+        Me.HundredPercentLabel.Text = "100%"
+        '
+        'RunButton
+        '
+        Me.RunButton.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RunButton.Location = New System.Drawing.Point(216, 312)
+        Me.RunButton.Name = "RunButton"
+        Me.RunButton.Size = New System.Drawing.Size(120, 27)
+        Me.RunButton.TabIndex = 3
+        Me.RunButton.Text = "Run"
+        Me.RunButton.UseVisualStyleBackColor = True
+        '
+        'BackgroundRun
+        '
+        Me.BackgroundRun.WorkerReportsProgress = True
+        '
+        'EntryError
+        '
+        Me.EntryError.ContainerControl = Me
+        '
+        'ExtractGHCNMonthly
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScroll = True
+        Me.BackColor = System.Drawing.Color.DimGray
+        Me.ClientSize = New System.Drawing.Size(552, 403)
+        Me.Controls.Add(Me.StatusLabel)
+        Me.Controls.Add(Me.ZeroPercentLabel)
+        Me.Controls.Add(Me.RunProgress)
+        Me.Controls.Add(Me.HundredPercentLabel)
+        Me.Controls.Add(Me.RunButton)
+        Me.Controls.Add(Me.OutputGroup)
+        Me.Controls.Add(Me.InputGroup)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.DendroToolsHelp.SetHelpKeyword(Me, "extractghcnmonthly.html")
+        Me.DendroToolsHelp.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.Topic)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "ExtractGHCNMonthly"
+        Me.DendroToolsHelp.SetShowHelp(Me, True)
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Extract GHCN Monthly Station Data"
+        Me.InputGroup.ResumeLayout(False)
+        Me.InputGroup.PerformLayout()
+        Me.OutputGroup.ResumeLayout(False)
+        Me.OutputGroup.PerformLayout()
+        CType(Me.EntryError, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents InputGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents StartRow As System.Windows.Forms.TextBox
+    Friend WithEvents InputFile As System.Windows.Forms.TextBox
+    Friend WithEvents InputFileBrowse As System.Windows.Forms.Button
+    Friend WithEvents StartRowLabel As System.Windows.Forms.Label
+    Friend WithEvents InputFileLabel As System.Windows.Forms.Label
+    Friend WithEvents OutputGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents OutputHeader As System.Windows.Forms.TextBox
+    Friend WithEvents OutputHeaderLabel As System.Windows.Forms.Label
+    Friend WithEvents OutputFile As System.Windows.Forms.TextBox
+    Friend WithEvents OutputFileBrowse As System.Windows.Forms.Button
+    Friend WithEvents OutputFileLabel As System.Windows.Forms.Label
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents ZeroPercentLabel As System.Windows.Forms.Label
+    Friend WithEvents RunProgress As System.Windows.Forms.ProgressBar
+    Friend WithEvents HundredPercentLabel As System.Windows.Forms.Label
+    Friend WithEvents RunButton As System.Windows.Forms.Button
+    Friend WithEvents PrecipData As System.Windows.Forms.RadioButton
+    Friend WithEvents TempData As System.Windows.Forms.RadioButton
+    Friend WithEvents DataTypeLabel As System.Windows.Forms.Label
+    Friend WithEvents StationNumber As System.Windows.Forms.TextBox
+    Friend WithEvents StationNumberLabel As System.Windows.Forms.Label
+    Friend WithEvents OutputUnits3 As System.Windows.Forms.RadioButton
+    Friend WithEvents OutputUnits2 As System.Windows.Forms.RadioButton
+    Friend WithEvents OutputUnits1 As System.Windows.Forms.RadioButton
+    Friend WithEvents UnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents BackgroundRun As System.ComponentModel.BackgroundWorker
+    Friend WithEvents EntryError As System.Windows.Forms.ErrorProvider
+    Friend WithEvents DendroToolsHelp As System.Windows.Forms.HelpProvider
+End Class
