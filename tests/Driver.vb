@@ -65,6 +65,12 @@ Public Class Driver
         Return Path(name)
     End Function
 
+    ''' <summary>Clicks a Browse button and answers its file dialog with the path.</summary>
+    Public Sub Choose(ByVal browse As Button, ByVal file As String)
+        FileAnswers.Enqueue(file)
+        browse.PerformClick()
+    End Sub
+
     ''' <summary>Clicks Run and waits until the form's status line says the run has ended.</summary>
     Public Function Run(ByVal form As Form) As String
         Dim Status As Label = form.Controls.Find("StatusLabel", True)(0)

@@ -663,9 +663,9 @@ Public Class ComputeAvgTotal
                                         If AmountCount <> 0 Then
                                             'Write the Year, Month, and Total to the output file
                                             TotalCount = Math.Round(TotalCount, 2)
-                                            PrintLine(1, CStr(InputYear) + Chr(9) + CStr(BeginMonth) + Chr(9) + CStr(TotalCount) + Chr(9) + CStr(MonthChecked))
+                                            PrintLine(1, CStr(InputYear - If(BeginMonth = 12, 1, 0)) + Chr(9) + CStr(BeginMonth) + Chr(9) + CStr(TotalCount) + Chr(9) + CStr(MonthChecked))
                                         Else
-                                            PrintLine(1, CStr(InputYear) + Chr(9) + CStr(BeginMonth) + Chr(9) + "-99" + Chr(9) + CStr(MonthChecked))
+                                            PrintLine(1, CStr(InputYear - If(BeginMonth = 12, 1, 0)) + Chr(9) + CStr(BeginMonth) + Chr(9) + "-99" + Chr(9) + CStr(MonthChecked))
                                         End If
                                 End Select
                             End If

@@ -432,9 +432,8 @@ Public Class ExtractGHCNDaily
                                 Case -9999
                                     SnowData(SubStringCounter) = -99
                                 Case Else
-                                    ' Snowfall is scaled exactly like PRCP: divided by ten, then
-                                    ' converted by the precipitation unit choice.
-                                    Temp1 = Temp1 / 10.0
+                                    ' Snowfall is stored in whole millimetres, then converted by
+                                    ' the precipitation unit choice.
                                     If OutputPrecipUnits = 1 Then Temp1 = Temp1 / 25.4
                                     If OutputPrecipUnits = 2 Then Temp1 = Temp1 / 10.0
                                     SnowData(SubStringCounter) = Temp1
@@ -451,7 +450,6 @@ Public Class ExtractGHCNDaily
                                 Case -9999
                                     SnowDepthData(SubStringCounter) = -99
                                 Case Else
-                                    Temp1 = Temp1 / 10.0
                                     If OutputPrecipUnits = 1 Then Temp1 = Temp1 / 25.4
                                     If OutputPrecipUnits = 2 Then Temp1 = Temp1 / 10.0
                                     SnowDepthData(SubStringCounter) = Temp1

@@ -284,9 +284,9 @@ Public Class ExtractGHCNMonthly
                 StationNumberString(9) = CharacterArray(9)
                 StationNumberString(10) = CharacterArray(10)
                 StationNumberLong = CLng(String.Concat(StationNumberString))
-                ' Characters 12 to 15 hold the year. A zero year in the handler below means no row
-                ' was parsed yet.
-                YearInteger = CInt(CharacterArray(12) + CharacterArray(13) + CharacterArray(14) + CharacterArray(15))
+                ' Temperature lines hold the year at characters 11 to 14, precipitation lines at 12
+                ' to 15. A zero year in the handler below means no row was parsed yet.
+                YearInteger = CInt(XString.Substring(If(InputDataType = 1, 11, 12), 4))
                 If StationNumberLong = InputDataStationNumber Then
                     StationNumberFound = 1
                     Select Case InputDataType
