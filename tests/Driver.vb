@@ -41,6 +41,8 @@ Public Class Driver
 
     ''' <summary>Shows the main window, as the program's start does.</summary>
     Public Function Start() As DendroTools.Main
+        DendroTools.RScriptLocation = Nothing
+        DendroTools.ImageDefault = 0
         Window = New DendroTools.Main
         Window.Show()
         Pump()
