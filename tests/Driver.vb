@@ -73,6 +73,16 @@ Public Class Driver
         browse.PerformClick()
     End Sub
 
+    ''' <summary>Clicks a figure window's Save As..., answers with a .png file and returns the image
+    ''' format that was written.</summary>
+    Public Function SaveFigure(ByVal figure As Form) As Drawing.Imaging.ImageFormat
+        Dim File As String = Path(figure.Name & ".png")
+        Choose(figure.Controls.Find("SaveAsButton", True)(0), File)
+        Using Saved As Drawing.Image = Drawing.Image.FromFile(File)
+            Return Saved.RawFormat
+        End Using
+    End Function
+
     ''' <summary>Clicks Run and waits until the form's status line says the run has ended.</summary>
     Public Function Run(ByVal form As Form) As String
         Dim Status As Label = form.Controls.Find("StatusLabel", True)(0)
