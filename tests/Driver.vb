@@ -12,6 +12,10 @@ Public Class Driver
     Public Shared ReadOnly Repo As String = FindRepo()
     Public Shared ReadOnly Rscript As String = IO.Path.Combine(Repo, "stubs", "Rscript")
 
+    ''' <summary>The folder the stand-in web server serves by host; nothing is served until a test
+    ''' publishes it.</summary>
+    Public Shared ReadOnly Web As String = Serve()
+
     Public ReadOnly Folder As String
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>Paths typed, in turn, into the file dialogs the program opens.</summary>
@@ -132,6 +136,29 @@ Public Class Driver
         Return Found
     End Function
 
+    ''' <summary>Starts the stand-in web server on a free port, serving an empty folder, and points
+    ''' this process and the R it starts at it.</summary>
+    Private Shared Function Serve() As String
+        Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "dendrotools-web-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Dim Probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Probe.Start()
+        Dim Port As Integer = CType(Probe.LocalEndpoint, Net.IPEndPoint).Port
+        Probe.Stop()
+        Dim Server As New Threading.Thread(Sub() WebServer.WebServer.Main({Folder, Port.ToString()})) With {.IsBackground = True}
+        Server.Start()
+        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & Port)
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", Port)
+        Return Folder
+    End Function
+
+    ''' <summary>Puts a file for the stand-in web server to serve as http://host/path.</summary>
+    Public Shared Sub Publish(ByVal host As String, ByVal path As String, ByVal text As String)
+        Dim Target As String = IO.Path.Combine(Web, host, path)
+        Directory.CreateDirectory(IO.Path.GetDirectoryName(Target))
+        File.WriteAllText(Target, text)
+    End Sub
+
     Private Shared Function FindRepo() As String
         Dim Here As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until File.Exists(IO.Path.Combine(Here, "build.sh"))
@@ -146,6 +173,9 @@ Public Class Driver
         Next
         Pump()
         Answerer.Stop()
+        For Each Site As String In Directory.GetDirectories(Web)
+            Directory.Delete(Site, True)
+        Next
         Directory.SetCurrentDirectory(Repo)
     End Sub
 
