@@ -6,5 +6,6 @@ for project in 001_DendroTools/src/DendroTools.vbproj 002_DendroToolsSettings/sr
     dotnet build -nologo -v q -clp:ErrorsOnly "$project" -o run
 done
 cp 001_DendroTools/R/*.R 002_DendroToolsSettings/R/*.R run/
+(cd 001_DendroTools/help && chmcmd DendroToolsUG.hhp > /dev/null 2>&1 && mv DendroToolsUG.chm ../../run/)
 [ -f run/settings.dat ] || cp 001_DendroTools/settings.dat run/
 mkdir -p "run/C:/DendroToolsR"
