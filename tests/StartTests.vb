@@ -56,4 +56,56 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EditCopyAndPasteMoveTheFocusedFieldsTextAndExitCloses()
+        Using Run As Driver = Driver.WithR()
+            Run.Start()
+            Dim Form As DendroTools.TransformMonth = Run.Open(Of DendroTools.TransformMonth)(Run.Window.TransformMonthlyDataToolStripMenuItem)
+            Form.OutputHeader.Text = "Monthly Columns"
+            Form.ActiveControl = Form.OutputHeader
+            Run.Window.CopyToolStripMenuItem.PerformClick()
+            Form.ActiveControl = Form.StartRow
+            Run.Window.PasteToolStripMenuItem.PerformClick()
+            Assert.Equal("Monthly Columns", Form.StartRow.Text)
+            Run.Window.ExitToolStripMenuItem.PerformClick()
+            Run.Pump()
+            Assert.False(Run.Window.Visible)
+            Assert.Equal(0, DendroTools.TransformMonthOpen)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditSettingsRunsTheSettingsProgramAndRereadsItsFile()
+        Using Run As New Driver("Nada", "PNG")
+            File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DendroToolsSettings.exe"), Run.Path("DendroToolsSettings.exe"))
+            Run.Start()
+            ' Stands in for the user: once the settings program's window is up, its file is saved
+            ' and the program is closed.
+            Dim User As New Threading.Thread(
+                Sub()
+                    Dim Settings As Process = Nothing
+                    Do While Settings Is Nothing
+                        Threading.Thread.Sleep(200)
+                        Settings = Process.GetProcesses().FirstOrDefault(Function(P) CommandLine(P).Contains("DendroToolsSettings.exe"))
+                    Loop
+                    Threading.Thread.Sleep(2000)
+                    File.WriteAllLines(Run.Path("settings.dat"), {Driver.Rscript, "GIF"})
+                    Settings.Kill()
+                End Sub) With {.IsBackground = True}
+            User.Start()
+            Run.Window.SettingsToolStripMenuItem.PerformClick()
+            Assert.Equal(Driver.Rscript, DendroTools.RScriptLocation)
+            Assert.Equal(3, DendroTools.ImageDefault)
+            Assert.DoesNotContain(Run.Messages, Function(Message) Message.Contains("cannot be adjusted"))
+        End Using
+    End Sub
+
+    Private Shared Function CommandLine(ByVal running As Process) As String
+        Try
+            Return File.ReadAllText("/proc/" & running.Id & "/cmdline")
+        Catch ex As Exception
+            Return ""
+        End Try
+    End Function
+
 End Class
