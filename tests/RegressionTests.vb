@@ -9,7 +9,9 @@ Public Class RegressionTests
         Dim Form As Regression = Run.Open(Of Regression)(Run.Window.RegressionModelingToolStripMenuItem)
         Run.Choose(Form.PredictorInputFileBrowse, Run.Data("predictors.txt"))
         Run.Choose(Form.PredictandInputFileBrowse, Run.Data("predictand.txt"))
-        Run.Choose(Form.OutputFileBrowse, Run.Path("model.txt"))
+        ' The output goes to a folder whose name holds a dot.
+        Directory.CreateDirectory(Run.Path("results.2026"))
+        Run.Choose(Form.OutputFileBrowse, Run.Path("results.2026/model.txt"))
         Form.PredictorStartRow.Text = "1"
         Form.PredictandStartRow.Text = "1"
         Form.InputVariables.Text = "3"
@@ -31,7 +33,7 @@ Public Class RegressionTests
         Using Run As Driver = Driver.WithR()
             Dim Form As Regression = Model(Run)
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
-            Dim Stats As String() = File.ReadAllLines(Run.Path("model Statistics.txt"))
+            Dim Stats As String() = File.ReadAllLines(Run.Path("results.2026/model Statistics.txt"))
             Assert.StartsWith("X1" & vbTab & "r = 0.99", Stats.Single(Function(Line) Line.StartsWith("X1" & vbTab)))
             Assert.EndsWith("Pass", Stats.Single(Function(Line) Line.StartsWith("X2" & vbTab)))
             Assert.EndsWith("Fail", Stats.Single(Function(Line) Line.StartsWith("X3" & vbTab)))
@@ -40,11 +42,11 @@ Public Class RegressionTests
             Assert.DoesNotContain(Stats, Function(Line) Line.StartsWith("X2 Coefficient"))
             Assert.Equal(3, Estimate(Stats, "Intercept Coefficient:"), 0)
             Assert.True(CDbl(Stats.Single(Function(Line) Line.StartsWith("Reduction of Error:")).Split(vbTab)(1)) > 0.9)
-            Dim Recon As String() = File.ReadAllLines(Run.Path("model.txt"))
+            Dim Recon As String() = File.ReadAllLines(Run.Path("results.2026/model.txt"))
             Assert.Equal(Tabbed("Year", "Flow Obs", "Flow Recon"), Recon(5))
             Dim First As String() = Recon(6).Split(vbTab)
             Assert.Equal(CDbl(First(1)), CDbl(First(2)), 0)
-            Assert.Equal(1 + 40, File.ReadAllLines(Run.Path("model Residuals.txt")).Length - 2)
+            Assert.Equal(1 + 40, File.ReadAllLines(Run.Path("results.2026/model Residuals.txt")).Length - 2)
             Form.Button_Plot.PerformClick()
             Form.ResidualsButton.PerformClick()
             Run.Pump()
@@ -64,12 +66,12 @@ Public Class RegressionTests
             Form.PredictandPrewhitenStartYear.Text = "1901"
             Form.PredictandPrewhitenEndYear.Text = "1960"
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
-            Dim Stats As String() = File.ReadAllLines(Run.Path("model Statistics.txt"))
+            Dim Stats As String() = File.ReadAllLines(Run.Path("results.2026/model Statistics.txt"))
             Assert.Contains("Autoregressive Modeling of Variables", Stats)
             Assert.Equal({"Flow", "X1", "X2", "X3"}, Stats.Where(Function(Line) Line.StartsWith("Variable:")).Select(Function(Line) Line.Split(vbTab)(1)))
             Assert.Contains("Regression Model Calibration -- Rereddened Data", Stats)
             Assert.Equal(1, Estimate(Stats, "Reconstruction Coefficient (X1):"), 1)
-            Assert.Equal(1 + 60, File.ReadAllLines(Run.Path("model Whitened Variables.txt")).Length - 2)
+            Assert.Equal(1 + 60, File.ReadAllLines(Run.Path("results.2026/model Whitened Variables.txt")).Length - 2)
         End Using
     End Sub
 
@@ -80,7 +82,7 @@ Public Class RegressionTests
             Form.InputVariables.Text = "1"
             Form.PerformScreening.Checked = False
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
-            Dim Stats As String() = File.ReadAllLines(Run.Path("model Statistics.txt"))
+            Dim Stats As String() = File.ReadAllLines(Run.Path("results.2026/model Statistics.txt"))
             Assert.DoesNotContain("Screening of Predictors", Stats)
             Assert.Contains("Modeling Type:" & vbTab & vbTab & "Simple Linear", Stats)
             Assert.Equal(2, Estimate(Stats, "X1 Coefficient (X1):"), 1)

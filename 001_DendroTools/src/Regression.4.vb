@@ -516,7 +516,7 @@ Partial Public Class Regression
         BackgroundRun.ReportProgress(percentBack)
 
         'Create output data file
-        temp = VarFuncMod.Regression_OutputData.IndexOf(".")
+        temp = VarFuncMod.Regression_OutputData.LastIndexOf(".")
         OutputDataStats = VarFuncMod.Regression_OutputData.Insert(temp, " Statistics")
         outputString2 = OutputDataHeader + " Statistics"
 
