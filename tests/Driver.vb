@@ -180,3 +180,12 @@ Public Class Driver
     End Sub
 
 End Class
+
+Public Module Fields
+
+    ''' <summary>The fields joined by tabs, as the program writes a line of its output files.</summary>
+    Public Function Tabbed(ParamArray fields As Object()) As String
+        Return String.Join(vbTab, fields)
+    End Function
+
+End Module

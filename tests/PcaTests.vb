@@ -4,10 +4,6 @@ Imports DendroTools
 ''' correlation is r = 0.0998, so the eigenvalues are 1 + r and 1 - r.</summary>
 Public Class PcaTests
 
-    Private Shared Function Tabbed(ParamArray fields As Object()) As String
-        Return String.Join(vbTab, fields)
-    End Function
-
     Private Shared Function RunPca(ByVal Run As Driver, ByVal rotate As Boolean) As PCA
         Run.Start()
         Dim Form As PCA = Run.Open(Of PCA)(Run.Window.PrincipalComponentsAnalysisToolStripMenuItem)

@@ -99,8 +99,4 @@ Public Class RegressionTests
         End Using
     End Sub
 
-    Private Shared Function Tabbed(ParamArray fields As Object()) As String
-        Return String.Join(vbTab, fields)
-    End Function
-
 End Class

@@ -4,10 +4,6 @@ Imports DendroTools
 ''' each run through its form with R, and the figure windows that draw their results.</summary>
 Public Class SeriesTests
 
-    Private Shared Function Tabbed(ParamArray fields As Object()) As String
-        Return String.Join(vbTab, fields)
-    End Function
-
     <Fact>
     Public Sub DoubleMassFindsAPlantedBreakpointAndPlotsIt()
         Using Run As Driver = Driver.WithR()

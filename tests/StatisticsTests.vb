@@ -7,10 +7,6 @@ Imports DendroTools
 ''' </summary>
 Public Class StatisticsTests
 
-    Private Shared Function Tabbed(ParamArray fields As Object()) As String
-        Return String.Join(vbTab, fields)
-    End Function
-
     <Fact>
     Public Sub AdjustedLatewoodByLeastSquaresAndByRobustLine()
         Using Run As Driver = Driver.WithR()
