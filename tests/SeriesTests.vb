@@ -121,4 +121,23 @@ Public Class SeriesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EventYearBeforeTheAnalysisIsRefused()
+        Using Run As Driver = Driver.WithR()
+            Run.Start()
+            Dim Form As SuperposedEpoch = Run.Open(Of SuperposedEpoch)(Run.Window.SuperposedEpochAnalysisToolStripMenuItem)
+            Run.Choose(Form.InputFileBrowse, Run.Data("epoch.txt"))
+            Run.Choose(Form.OutputFileBrowse, Run.Path("epoch-out.txt"))
+            Form.StartRow.Text = "1"
+            Form.AnalysisStartYear.Text = "1901"
+            Form.AnalysisEndYear.Text = "1960"
+            Form.EventYears.Lines = {"1890", "1925"}
+            Form.OutputHeader.Text = "Epochs"
+            Form.RunButton.PerformClick()
+            Run.Pump()
+            Assert.Contains("The event year, 1890, occurs before the analysis start year.", Run.Messages.Single())
+            Assert.False(File.Exists(Run.Path("epoch-out.txt")))
+        End Using
+    End Sub
+
 End Class
