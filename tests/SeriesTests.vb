@@ -52,19 +52,25 @@ Public Class SeriesTests
         End Using
     End Sub
 
+    ''' <summary>Opens Superposed Epoch Analysis from the started program and fills it for epoch.txt.</summary>
+    Private Shared Function Epochs(ByVal Run As Driver, ParamArray events As String()) As SuperposedEpoch
+        Run.Start()
+        Dim Form As SuperposedEpoch = Run.Open(Of SuperposedEpoch)(Run.Window.SuperposedEpochAnalysisToolStripMenuItem)
+        Run.Choose(Form.InputFileBrowse, Run.Data("epoch.txt"))
+        Run.Choose(Form.OutputFileBrowse, Run.Path("epoch-out.txt"))
+        Form.StartRow.Text = "1"
+        Form.AnalysisStartYear.Text = "1901"
+        Form.AnalysisEndYear.Text = "1960"
+        Form.EventYears.Lines = events
+        Form.OutputHeader.Text = "Epochs"
+        Return Form
+    End Function
+
     <Fact>
     Public Sub SuperposedEpochFindsThePlantedDrop()
         Using Run As Driver = Driver.WithR()
-            Run.Start()
-            Dim Form As SuperposedEpoch = Run.Open(Of SuperposedEpoch)(Run.Window.SuperposedEpochAnalysisToolStripMenuItem)
-            Run.Choose(Form.InputFileBrowse, Run.Data("epoch.txt"))
-            Run.Choose(Form.OutputFileBrowse, Run.Path("epoch-out.txt"))
-            Form.StartRow.Text = "1"
-            Form.AnalysisStartYear.Text = "1901"
-            Form.AnalysisEndYear.Text = "1960"
-            Form.EventYears.Lines = {"1910", "1925", "1940", "1955"}
+            Dim Form As SuperposedEpoch = Epochs(Run, "1910", "1925", "1940", "1955")
             Form.LagYears.Text = "2"
-            Form.OutputHeader.Text = "Epochs"
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Dim Lines As String() = File.ReadAllLines(Run.Path("epoch-out.txt"))
             Dim Rows As String() = Lines.Skip(Array.IndexOf(Lines, Tabbed("Year", "P-Value")) + 1).ToArray()
@@ -124,15 +130,7 @@ Public Class SeriesTests
     <Fact>
     Public Sub EventYearBeforeTheAnalysisIsRefused()
         Using Run As Driver = Driver.WithR()
-            Run.Start()
-            Dim Form As SuperposedEpoch = Run.Open(Of SuperposedEpoch)(Run.Window.SuperposedEpochAnalysisToolStripMenuItem)
-            Run.Choose(Form.InputFileBrowse, Run.Data("epoch.txt"))
-            Run.Choose(Form.OutputFileBrowse, Run.Path("epoch-out.txt"))
-            Form.StartRow.Text = "1"
-            Form.AnalysisStartYear.Text = "1901"
-            Form.AnalysisEndYear.Text = "1960"
-            Form.EventYears.Lines = {"1890", "1925"}
-            Form.OutputHeader.Text = "Epochs"
+            Dim Form As SuperposedEpoch = Epochs(Run, "1890", "1925")
             Form.RunButton.PerformClick()
             Run.Pump()
             Assert.Contains("The event year, 1890, occurs before the analysis start year.", Run.Messages.Single())

@@ -65,18 +65,24 @@ Public Class StatisticsTests
         End Using
     End Sub
 
+    ''' <summary>Opens Correlation Matrices from the started program and fills it for A, B and C.</summary>
+    Private Shared Function Matrix(ByVal Run As Driver) As CorrMatrix
+        Run.Start()
+        Dim Form As CorrMatrix = Run.Open(Of CorrMatrix)(Run.Window.ComputeCorrelationMatrixToolStripMenuItem)
+        Run.Choose(Form.InputFileBrowse, Run.Data("rings.txt"))
+        Run.Choose(Form.OutputFileBrowse, Run.Path("matrix.txt"))
+        Form.StartRow.Text = "1"
+        Form.Variables.Text = "3"
+        Form.StartYear.Text = "1951"
+        Form.EndYear.Text = "1962"
+        Form.OutputHeader.Text = "Matrix"
+        Return Form
+    End Function
+
     <Fact>
     Public Sub CorrelationMatricesOfThreeVariables()
         Using Run As Driver = Driver.WithR()
-            Run.Start()
-            Dim Form As CorrMatrix = Run.Open(Of CorrMatrix)(Run.Window.ComputeCorrelationMatrixToolStripMenuItem)
-            Run.Choose(Form.InputFileBrowse, Run.Data("rings.txt"))
-            Run.Choose(Form.OutputFileBrowse, Run.Path("matrix.txt"))
-            Form.StartRow.Text = "1"
-            Form.Variables.Text = "3"
-            Form.StartYear.Text = "1951"
-            Form.EndYear.Text = "1962"
-            Form.OutputHeader.Text = "Matrix"
+            Dim Form As CorrMatrix = Matrix(Run)
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Dim Lines As String() = File.ReadAllLines(Run.Path("matrix.txt"))
             Dim Block = Function(Title As String) Lines.Skip(Array.IndexOf(Lines, Title) + 2).Take(2).ToArray()
@@ -109,15 +115,7 @@ Public Class StatisticsTests
     <Fact>
     Public Sub MissingRscriptIsReportedBeforeARun()
         Using Run As New Driver("Nada", "PNG")
-            Run.Start()
-            Dim Form As CorrMatrix = Run.Open(Of CorrMatrix)(Run.Window.ComputeCorrelationMatrixToolStripMenuItem)
-            Run.Choose(Form.InputFileBrowse, Run.Data("rings.txt"))
-            Run.Choose(Form.OutputFileBrowse, Run.Path("matrix.txt"))
-            Form.StartRow.Text = "1"
-            Form.Variables.Text = "3"
-            Form.StartYear.Text = "1951"
-            Form.EndYear.Text = "1962"
-            Form.OutputHeader.Text = "Matrix"
+            Dim Form As CorrMatrix = Matrix(Run)
             Form.RunButton.PerformClick()
             Run.Pump()
             Assert.Contains("has not been set", Run.Messages.Last())
