@@ -326,7 +326,7 @@ Namespace Charting
             Dim Plot As New RectangleF(bounds.Left + 90, Top + 10, bounds.Width - 120, bounds.Bottom - Top - 80 - LegendHeight)
             If Plot.Width < 10 OrElse Plot.Height < 10 Then Exit Sub
 
-            ' The range of each axis: its Minimum and Maximum where set, else the data's.
+            ' The range of each axis: its Minimum and Maximum where set, else the data's, with zero on the y axis unless IsStartedFromZero is False.
             Dim XMin, XMax, YMin, YMax As Double
             XMin = Double.MaxValue : XMax = Double.MinValue : YMin = Double.MaxValue : YMax = Double.MinValue
             For Each S As Series In Shown
@@ -339,6 +339,7 @@ Namespace Charting
             If XMin > XMax Then XMin = 0 : XMax = 1
             If YMin > YMax Then YMin = 0 : YMax = 1
             If Shown.Exists(Function(S) S.ChartType = SeriesChartType.Column) Then XMin -= 0.5 : XMax += 0.5
+            If Area.AxisY.IsStartedFromZero Then YMin = Math.Min(YMin, 0) : YMax = Math.Max(YMax, 0)
             If Not Double.IsNaN(Area.AxisX.Minimum) Then XMin = Area.AxisX.Minimum
             If Not Double.IsNaN(Area.AxisX.Maximum) Then XMax = Area.AxisX.Maximum
             If Not Double.IsNaN(Area.AxisY.Minimum) Then YMin = Area.AxisY.Minimum
