@@ -62,6 +62,18 @@ Public Class StatisticsTests
             Dim Expected As Integer = Array.IndexOf(Lines, "Expected Frequencies:")
             Assert.Equal({Tabbed("<=25th", 0.75, 0.75, 0.75, 0.75), Tabbed("<=50th", 1, 1, 1, 1)}, Lines.Skip(Expected + 2).Take(2))
             Assert.Equal("Chi-Squared Test:" & vbTab & "p = 0.0822", Lines.Last())
+
+            ' Dry days are 0 in eleven of sixteen years, so their first two quartiles are both 0:
+            ' the <=50th class stays empty and the test runs over the three classes that hold values.
+            Run.Choose(Form.InputFileBrowse, Run.Data("drydays.txt"))
+            Form.Variable2Column.Text = "3"
+            Form.AnalysisStartYear.Text = "1962"
+            Form.AnalysisEndYear.Text = "1977"
+            Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
+            Lines = File.ReadAllLines(Run.Path("table.txt"))
+            Assert.Equal({Tabbed("<=25th", 0, 3, 4, 4), Tabbed("<=50th", 0, 0, 0, 0), Tabbed("<=75th", 0, 1, 0, 0), Tabbed(" >75th", 4, 0, 0, 0)}, Lines.Skip(Observed + 2).Take(4))
+            Assert.Equal({Tabbed("<=50th", 0, 0, 0, 0), Tabbed("<=75th", 0.25, 0.25, 0.25, 0.25)}, Lines.Skip(Expected + 3).Take(2))
+            Assert.Equal("Chi-Squared Test:" & vbTab & "p = 0.0043", Lines.Last())
         End Using
     End Sub
 
