@@ -101,6 +101,8 @@ Public Class SeriesTests
             Assert.Equal(Tabbed("Variable:", "A"), Lines(5))
             Assert.Equal(Tabbed("Jan (t-1)", Lines(8).Split(vbTab)(1), Lines(8).Split(vbTab)(2), 0.6021), Lines(8))
             Assert.Equal(Tabbed("Jun (t) ", 1, "p < 0.0001", 0.576), Lines(8 + 12 + 5))
+            ' March of year t gives p = 0.28865002, which rounds up only from more than 7 digits.
+            Assert.Equal("p = 0.2887", Lines(8 + 12 + 2).Split(vbTab)(2))
             Form.Button_Plot.PerformClick()
             Run.Pump()
             Assert.Equal(Drawing.Imaging.ImageFormat.Png, Run.SaveFigure(Application.OpenForms.OfType(Of CorrFunctionFig).Single()))

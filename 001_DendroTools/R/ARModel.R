@@ -14,6 +14,7 @@ arind<-1
 indstartyear<-1901
 indendyear<-2000
 arcriterion<-1
+options(digits=15)
 dat<-read.table("Regression_RData.txt",header=TRUE,sep="\t",check.names=FALSE,quote="",comment.char="")
 dat[dat==-99]<-NA
 years<-dat[,1]

@@ -12,6 +12,7 @@ read<-function(name) {
   dat[dat==-99]<-NA
   dat
 }
+options(digits=15)
 predictors<-read("CorrFunction_RPredictorData.txt")
 months<-list(read("CorrFunction_RPredictandLagData.txt"),read("CorrFunction_RPredictandData.txt"))
 out<-file("CorrFunction_ROut.txt","w")

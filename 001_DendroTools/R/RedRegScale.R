@@ -16,6 +16,7 @@ verendyear<-2000
 white<-0
 modelorder<-0
 library(lmtest)
+options(digits=15)
 dat<-read.table("Regression_RData.txt",header=TRUE,sep="\t",check.names=FALSE,quote="",comment.char="")
 dat[dat==-99]<-NA
 years<-dat[,1]
@@ -45,5 +46,5 @@ cat(mean(y,na.rm=TRUE),mean(final,na.rm=TRUE),sep="\n",file=out)
 writeLines(c("","Year\tObserved\tReconstruction"),out)
 y[is.na(y)]<--99
 final[is.na(final)]<--99
-write.table(data.frame(years,y,round(final,6)),out,sep="\t",quote=FALSE,row.names=FALSE,col.names=FALSE)
+write.table(data.frame(years,y,final),out,sep="\t",quote=FALSE,row.names=FALSE,col.names=FALSE)
 close(out)

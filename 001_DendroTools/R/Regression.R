@@ -13,6 +13,7 @@ verstartyear<-1901
 verendyear<-2000
 regformula<-(Y~X)
 library(lmtest)
+options(digits=15)
 dat<-read.table("Regression_RData.txt",header=TRUE,sep="\t",check.names=FALSE,quote="",comment.char="")
 dat[dat==-99]<-NA
 years<-dat[,1]

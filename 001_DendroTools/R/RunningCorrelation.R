@@ -8,6 +8,7 @@
 # Dendro Tools replaces line 10 with the window size chosen on the form.
 #
 corrwindow<-21
+options(digits=15)
 dat<-read.table("RunningCorr_RData.txt",header=TRUE,sep="\t",check.names=FALSE,quote="",comment.char="")
 dat[dat==-99]<-NA
 years<-seq(min(dat[dat[,1]!=0,1]),length.out=nrow(dat))

@@ -10,6 +10,7 @@
 calstartyear<-1901
 calendyear<-2000
 criterion<-0.1
+options(digits=15)
 dat<-read.table("Regression_RData.txt",header=TRUE,sep="\t",check.names=FALSE,quote="",comment.char="")
 cal<-dat[dat[,1]>=calstartyear & dat[,1]<=calendyear,]
 cal[cal==-99]<-NA
