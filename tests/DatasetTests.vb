@@ -18,8 +18,8 @@ Public Class DatasetTests
             Form.OutputHeader.Text = "Station"
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Dim Lines As String() = Output(Run.Path("daily.txt"))
-            Assert.Equal("Year" & vbTab & "Month" & vbTab & "Day" & vbTab & "Min" & vbTab & "Max" & vbTab & "Precip" & vbTab & "Snow" & vbTab & "SnowDepth", Lines(0))
-            Assert.Equal("2000" & vbTab & "1" & vbTab & "1" & vbTab & "-5" & vbTab & "10" & vbTab & "25.4" & vbTab & "100" & vbTab & "254", Lines(1))
+            Assert.Equal(Tabbed("Year", "Month", "Day", "Min", "Max", "Precip", "Snow", "SnowDepth"), Lines(0))
+            Assert.Equal(Tabbed("2000", "1", "1", "-5", "10", "25.4", "100", "254"), Lines(1))
             Assert.Equal(1 + 31 + 29, Lines.Length)
 
             Form.TempMean.Checked = True
@@ -27,8 +27,8 @@ Public Class DatasetTests
             Form.PrecipInches.Checked = True
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Lines = Output(Run.Path("daily.txt"))
-            Assert.Equal("2000" & vbTab & "1" & vbTab & "1" & vbTab & "36.5" & vbTab & "1" & vbTab & "3.94" & vbTab & "10", Lines(1))
-            Assert.Equal("2000" & vbTab & "1" & vbTab & "31" & vbTab & "-99", String.Join(vbTab, Lines(31).Split(vbTab).Take(4)))
+            Assert.Equal(Tabbed("2000", "1", "1", "36.5", "1", "3.94", "10"), Lines(1))
+            Assert.Equal(Tabbed("2000", "1", "31", "-99"), String.Join(vbTab, Lines(31).Split(vbTab).Take(4)))
         End Using
     End Sub
 
@@ -45,16 +45,16 @@ Public Class DatasetTests
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Dim Lines As String() = Output(Run.Path("monthly.txt"))
             Assert.Equal(1 + 24, Lines.Length)
-            Assert.Equal({"1950" & vbTab & "1" & vbTab & "-5.2", "1950" & vbTab & "2" & vbTab & "10.5"}, Lines.Skip(1).Take(2))
-            Assert.Equal("1950" & vbTab & "12" & vbTab & "-99", Lines(12))
-            Assert.Equal("1951" & vbTab & "1" & vbTab & "1", Lines(13))
+            Assert.Equal({Tabbed("1950", "1", "-5.2"), Tabbed("1950", "2", "10.5")}, Lines.Skip(1).Take(2))
+            Assert.Equal(Tabbed("1950", "12", "-99"), Lines(12))
+            Assert.Equal(Tabbed("1951", "1", "1"), Lines(13))
 
             Form.PrecipData.Checked = True
             Form.OutputUnits3.Checked = True
             Run.Choose(Form.InputFileBrowse, Run.Data("ghcnm_prcp.dat"))
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Lines = Output(Run.Path("monthly.txt"))
-            Assert.Equal({"Year" & vbTab & "Month" & vbTab & "Precip", "1950" & vbTab & "1" & vbTab & "25.4", "1950" & vbTab & "2" & vbTab & "0", "1950" & vbTab & "3" & vbTab & "-99", "1950" & vbTab & "4" & vbTab & "10"}, Lines.Take(5))
+            Assert.Equal({Tabbed("Year", "Month", "Precip"), Tabbed("1950", "1", "25.4"), Tabbed("1950", "2", "0"), Tabbed("1950", "3", "-99"), Tabbed("1950", "4", "10")}, Lines.Take(5))
         End Using
     End Sub
 
@@ -69,7 +69,7 @@ Public Class DatasetTests
             Form.OutputHeader.Text = "Station"
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Dim Lines As String() = Output(Run.Path("ushcn.txt"))
-            Assert.Equal({"Year" & vbTab & "Month" & vbTab & "Temp", "1950" & vbTab & "1" & vbTab & "12.3", "1950" & vbTab & "2" & vbTab & "-99", "1950" & vbTab & "3" & vbTab & "5"}, Lines.Take(4))
+            Assert.Equal({Tabbed("Year", "Month", "Temp"), Tabbed("1950", "1", "12.3"), Tabbed("1950", "2", "-99"), Tabbed("1950", "3", "5")}, Lines.Take(4))
             Assert.Equal(1 + 24, Lines.Length)
         End Using
     End Sub
@@ -85,12 +85,12 @@ Public Class DatasetTests
             Form.DataColumns.Text = "1"
             Form.OutputHeader.Text = "Filled"
             Assert.Equal("Status:  Run Completed Successfully...Number of Gaps = 2", Run.Run(Form))
-            Assert.Equal({"1950" & vbTab & "1" & vbTab & "2" & vbTab & "2.5", "1950" & vbTab & "1" & vbTab & "3" & vbTab & "-99", "1950" & vbTab & "1" & vbTab & "4" & vbTab & "-99", "1950" & vbTab & "1" & vbTab & "5" & vbTab & "3.5"}, Output(Run.Path("filled.txt")).Skip(2).Take(4))
+            Assert.Equal({Tabbed("1950", "1", "2", "2.5"), Tabbed("1950", "1", "3", "-99"), Tabbed("1950", "1", "4", "-99"), Tabbed("1950", "1", "5", "3.5")}, Output(Run.Path("filled.txt")).Skip(2).Take(4))
 
             Form.Format2.Checked = True
             Run.Choose(Form.InputFileBrowse, Run.Data("gap_monthly.txt"))
             Assert.Equal("Status:  Run Completed Successfully...Number of Gaps = 2", Run.Run(Form))
-            Assert.Equal({"1950" & vbTab & "11" & vbTab & "1", "1950" & vbTab & "12" & vbTab & "-99", "1951" & vbTab & "1" & vbTab & "-99", "1951" & vbTab & "2" & vbTab & "4"}, Output(Run.Path("filled.txt")).Skip(1).Take(4))
+            Assert.Equal({Tabbed("1950", "11", "1"), Tabbed("1950", "12", "-99"), Tabbed("1951", "1", "-99"), Tabbed("1951", "2", "4")}, Output(Run.Path("filled.txt")).Skip(1).Take(4))
         End Using
     End Sub
 
@@ -106,8 +106,8 @@ Public Class DatasetTests
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Dim Lines As String() = Output(Run.Path("columns.txt"))
             Assert.Equal(1 + 24, Lines.Length)
-            Assert.Equal("1950" & vbTab & "12" & vbTab & "12", Lines(12))
-            Assert.Equal("1951" & vbTab & "3" & vbTab & "30", Lines(15))
+            Assert.Equal(Tabbed("1950", "12", "12"), Lines(12))
+            Assert.Equal(Tabbed("1951", "3", "30"), Lines(15))
         End Using
     End Sub
 
@@ -126,11 +126,11 @@ Public Class DatasetTests
             Next
             Form.Total.Checked = True
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
-            Assert.Equal({"Year" & vbTab & "Month" & vbTab & "Precip" & vbTab & "Flags", "1950" & vbTab & "11" & vbTab & "465" & vbTab & "0", "1950" & vbTab & "12" & vbTab & "465" & vbTab & "1", "1951" & vbTab & "1" & vbTab & "496" & vbTab & "0"}, Output(Run.Path("totals.txt")))
+            Assert.Equal({Tabbed("Year", "Month", "Precip", "Flags"), Tabbed("1950", "11", "465", "0"), Tabbed("1950", "12", "465", "1"), Tabbed("1951", "1", "496", "0")}, Output(Run.Path("totals.txt")))
 
             Form.Average.Checked = True
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
-            Assert.Equal({"1950" & vbTab & "11" & vbTab & "15.5" & vbTab & "0", "1950" & vbTab & "12" & vbTab & "15.5" & vbTab & "1", "1951" & vbTab & "1" & vbTab & "16" & vbTab & "0"}, Output(Run.Path("totals.txt")).Skip(1))
+            Assert.Equal({Tabbed("1950", "11", "15.5", "0"), Tabbed("1950", "12", "15.5", "1"), Tabbed("1951", "1", "16", "0")}, Output(Run.Path("totals.txt")).Skip(1))
 
             Form.Format2.Checked = True
             Form.ComputeRange.Checked = True
@@ -139,11 +139,11 @@ Public Class DatasetTests
             Run.Choose(Form.InputFileBrowse, Run.Data("monthly.txt"))
             Form.DataColumn.Text = "3"
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
-            Assert.Equal({"Year" & vbTab & "Temp" & vbTab & "Flags", "1950" & vbTab & "7" & vbTab & "0", "1951" & vbTab & "19" & vbTab & "0"}, Output(Run.Path("totals.txt")))
+            Assert.Equal({Tabbed("Year", "Temp", "Flags"), Tabbed("1950", "7", "0"), Tabbed("1951", "19", "0")}, Output(Run.Path("totals.txt")))
 
             Form.Total.Checked = True
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
-            Assert.Equal({"1950" & vbTab & "21" & vbTab & "0", "1951" & vbTab & "57" & vbTab & "0"}, Output(Run.Path("totals.txt")).Skip(1))
+            Assert.Equal({Tabbed("1950", "21", "0"), Tabbed("1951", "57", "0")}, Output(Run.Path("totals.txt")).Skip(1))
         End Using
     End Sub
 
@@ -164,8 +164,8 @@ Public Class DatasetTests
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Dim Lines As String() = Output(Run.Path("return.txt"))
             Assert.Equal("Return Interval:" & vbTab & vbTab & "10 years", Lines(4))
-            Assert.Equal("Probability In Any Year:" & vbTab & "0.1", Lines(5))
-            Assert.Equal({"1" & vbTab & "0.1", "2" & vbTab & "0.19", "3" & vbTab & "0.271"}, Lines.Skip(8))
+            Assert.Equal(Tabbed("Probability In Any Year:", "0.1"), Lines(5))
+            Assert.Equal({Tabbed("1", "0.1"), Tabbed("2", "0.19"), Tabbed("3", "0.271")}, Lines.Skip(8))
 
             Dim Figure As ReturnTimeFig = Application.OpenForms.OfType(Of ReturnTimeFig).Single()
             Run.Choose(Figure.SaveAsButton, Run.Path("return.bmp"))
