@@ -13,10 +13,11 @@ dat<-read.table("ContingencyTable_RData.txt",header=TRUE,sep="\t",check.names=FA
 probs<-if (Table4x4==1) c(0.25,0.5,0.75) else 0.5
 classes<-function(x) factor(findInterval(x,quantile(x,probs,names=FALSE),left.open=TRUE),levels=0:length(probs))
 observed<-table(classes(dat[,3]),classes(dat[,2]))
-held<-list(rowSums(observed)>0,colSums(observed)>0)
-test<-suppressWarnings(chisq.test(observed[held[[1]],held[[2]]]))
+rows<-rowSums(observed)>0
+cols<-colSums(observed)>0
+test<-suppressWarnings(chisq.test(observed[rows,cols]))
 expected<-0*unclass(observed)
-expected[held[[1]],held[[2]]]<-test$expected
+expected[rows,cols]<-test$expected
 out<-file("ContingencyTable_ROut.txt","w")
 writeLines(c("Contingency Table","","Observed"),out)
 write.table(unclass(observed),out,sep="\t",quote=FALSE,row.names=FALSE,col.names=FALSE)
