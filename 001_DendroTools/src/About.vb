@@ -7,8 +7,9 @@ Public Class About
         MyBase.OnPaint(e)
         ' Diagonal gradient from DimGray at top-left to Black at bottom-right. The labels have
         ' transparent backgrounds, so this shows behind their text.
-        Dim gradientBrush As New LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
-        e.Graphics.FillRectangle(gradientBrush, Me.ClientRectangle)
+        Using gradientBrush As New LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
+            e.Graphics.FillRectangle(gradientBrush, Me.ClientRectangle)
+        End Using
     End Sub
 
     Private Sub About_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
