@@ -34,6 +34,7 @@ Public Class ComputeAdjLW
             New LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.DimGray, Color.Black)
 
         e.Graphics.FillRectangle(bgBrush, ClientRectangle)
+        bgBrush.Dispose()
 
     End Sub
 
@@ -140,6 +141,7 @@ Public Class ComputeAdjLW
             EntryError.SetError(EarlywoodStartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(EarlywoodStartRow) <> "" Then Exit Sub
         If LatewoodInputData = "" Then
             EntryError.SetError(LatewoodInputFile, "Required input dataset missing.")
             Exit Sub
@@ -292,9 +294,16 @@ Public Class ComputeAdjLW
             Exit Sub
         End Try
         LatewoodInputDataSampleSize = i
-        ' Only the first and last years are compared. The data file below pairs earlywood and
-        ' latewood values by row index, so both files are expected to list the same years in the
-        ' same order.
+        If EarlywoodInputDataSampleSize = 0 Or LatewoodInputDataSampleSize = 0 Then
+            MsgBox("Earlywood or latewood input data contain no values after the start row.  Make sure the data start row is correct.", MsgBoxStyle.Critical, "Dendro Tools")
+            ComputeAdjLW_Exception = 1
+            EarlywoodInputDataReader.Close()
+            LatewoodInputDataReader.Close()
+            Exit Sub
+        End If
+        ' The first and last years and the number of rows are compared. The data file below pairs
+        ' earlywood and latewood values by row index, so both files are expected to list the same
+        ' years in the same order.
         If EarlywoodInputYears(0) <> LatewoodInputLatewoodYear(0) Then
             MsgBox("Earlywood and latewood input data have different start years.  Input earlywood and latewood data must have the same start years.", MsgBoxStyle.Critical, "Dendro Tools")
             ComputeAdjLW_Exception = 1
@@ -304,6 +313,13 @@ Public Class ComputeAdjLW
         End If
         If EarlywoodInputYears(EarlywoodInputDataSampleSize - 1) <> LatewoodInputLatewoodYear(LatewoodInputDataSampleSize - 1) Then
             MsgBox("Earlywood and latewood input data have different end years.  Input earlywood and latewood data must have the same end years.", MsgBoxStyle.Critical, "Dendro Tools")
+            ComputeAdjLW_Exception = 1
+            EarlywoodInputDataReader.Close()
+            LatewoodInputDataReader.Close()
+            Exit Sub
+        End If
+        If EarlywoodInputDataSampleSize <> LatewoodInputDataSampleSize Then
+            MsgBox("Earlywood and latewood input data have different numbers of years.  Input earlywood and latewood data must have the same years.", MsgBoxStyle.Critical, "Dendro Tools")
             ComputeAdjLW_Exception = 1
             EarlywoodInputDataReader.Close()
             LatewoodInputDataReader.Close()
@@ -379,17 +395,18 @@ Public Class ComputeAdjLW
             ComputeAdjLW_Exception = 1
             Exit Sub
         End Try
+        Dim ROutputReader As System.IO.StreamReader = Nothing
         Try
             ComputeAdjLW_ROutput = DendroTools_RWorkingDirectory & "\" & "AdjustedLW_ROut.txt"
-            Dim ROutputReader As New System.IO.StreamReader(ComputeAdjLW_ROutput)
+            ROutputReader = New System.IO.StreamReader(ComputeAdjLW_ROutput)
             ' The R output is read by position: two lines are skipped, then the correlation, then
             ' the p-value, then one line is skipped, then one line per year.
             RLine = ROutputReader.ReadLine()
             RLine = ROutputReader.ReadLine()
-            Corr = ROutputReader.ReadLine()
+            Corr = Double.Parse(ROutputReader.ReadLine(), System.Globalization.CultureInfo.InvariantCulture)
             ' For example, 0.123456 becomes 0.1235.
             Corr = Round(Corr, 4)
-            Pval = ROutputReader.ReadLine()
+            Pval = Double.Parse(ROutputReader.ReadLine(), System.Globalization.CultureInfo.InvariantCulture)
             Pval = Round(Pval, 4)
             ' After rounding to four places, any p-value below 0.00005 becomes 0, so it is
             ' reported as a bound rather than as zero.
@@ -409,6 +426,7 @@ Public Class ComputeAdjLW
         Catch ex As Exception
             MsgBox("Error reading output from R: " & ex.Message & vbCrLf & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             ComputeAdjLW_Exception = 1
+            If ROutputReader IsNot Nothing Then ROutputReader.Close()
             FileClose(1)
             Exit Sub
         End Try
@@ -433,6 +451,7 @@ Public Class ComputeAdjLW
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then ComputeAdjLW_Exception = 1
         Select Case ComputeAdjLW_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"
