@@ -35,6 +35,7 @@ Public Class ContingencyTable
             Color.DimGray, _
             Color.Black)
         e.Graphics.FillRectangle(linGrBrush, Me.ClientRectangle)
+        linGrBrush.Dispose()
     End Sub
 
     Private Sub ContingencyTable_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
@@ -236,6 +237,10 @@ Public Class ContingencyTable
 
         If AnalysisEndYear.Text = "" Then
             EntryError.SetError(AnalysisEndYear, "Required input data information missing.")
+            Exit Sub
+        End If
+
+        If EntryError.GetError(StartRow) <> "" OrElse EntryError.GetError(Variable1Column) <> "" OrElse EntryError.GetError(Variable2Column) <> "" OrElse EntryError.GetError(AnalysisStartYear) <> "" OrElse EntryError.GetError(AnalysisEndYear) <> "" Then
             Exit Sub
         End If
 
@@ -581,6 +586,7 @@ Public Class ContingencyTable
         Catch ex As Exception
             MsgBox("Error reading output from R: " & ex.Message & vbCrLf & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             ContingencyTable_Exception = 1
+            If OutputReader IsNot Nothing Then OutputReader.Close()
             FileClose(1)
             Exit Sub
         End Try
@@ -608,8 +614,9 @@ Public Class ContingencyTable
 
         Dim OutputDataReader As StreamReader
 
-        ' ContingencyTable_Exception is 0 only if DoWork reached the end. Every failure path sets
-        ' it to 1 before exiting.
+        ' ContingencyTable_Exception is 0 only if DoWork reached the end. Every handled failure path
+        ' sets it to 1 before exiting, and an unhandled error sets it to 1 here.
+        If e.Error IsNot Nothing Then ContingencyTable_Exception = 1
         Select Case ContingencyTable_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"
