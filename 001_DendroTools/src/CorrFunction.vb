@@ -41,6 +41,7 @@ Public Class CorrFunction
         ' the bottom right.
         Dim brush As New LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(brush, Me.ClientRectangle)
+        brush.Dispose()
     End Sub
 
     Private Sub CorrFunction_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -390,6 +391,13 @@ Public Class CorrFunction
             EntryError.SetError(AnalysisEndYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(PredictorStartRow) <> "" Or EntryError.GetError(InputVariables) <> "" Or EntryError.GetError(PredictandStartRow) <> "" Or EntryError.GetError(AnalysisStartYear) <> "" Or EntryError.GetError(AnalysisEndYear) <> "" Then
+            Exit Sub
+        End If
+        If EndYear < StartYear Then
+            MsgBox("The analysis end year cannot be before the analysis start year.", MsgBoxStyle.Critical, "Dendro Tools")
+            Exit Sub
+        End If
 
         'File Access Errors
         'Can the input predictor data be read?
@@ -421,6 +429,7 @@ Public Class CorrFunction
         RunButton.Enabled = False
         Button_Plot.Enabled = False
         OutputStatistics.Text = ""
+        SetRunInputsEnabled(False)
         BackgroundRun.RunWorkerAsync()
     End Sub
 
@@ -678,7 +687,7 @@ Public Class CorrFunction
             Next
             ' Each original variable becomes one column per ticked shift, so the count is
             ' multiplied by the number of ticked boxes. Example: 3 variables with Lag1, 0 and
-            ' Lead1 ticked gives 9 columns after the year column. After a successful run,
+            ' Lead1 ticked gives 9 columns after the year column. After the run,
             ' RunWorkerCompleted reloads the count from the form because this field now holds the
             ' expanded count.
             PredictorDataVariables = PredictorDataVariables * Counter
@@ -1107,6 +1116,7 @@ Public Class CorrFunction
         Catch ex As Exception
             MsgBox("Error reading output from R: " & ex.Message & vbCrLf & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             CorrFunction_Exception = 1
+            LineReader.Close()
             FileClose(1)
             Exit Sub
         End Try
@@ -1136,6 +1146,9 @@ Public Class CorrFunction
     ''' Runs on the UI thread after the worker returns, including after an early Exit Sub.
     ''' </summary>
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            CorrFunction_Exception = 1
+        End If
         Select Case CorrFunction_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"
@@ -1151,20 +1164,30 @@ Public Class CorrFunction
                 Reader.Close()
                 OutputStatistics.Focus()
                 OutputStatistics.SelectionLength = 0
-                ' The worker replaced PredictorDataVariables with the expanded count. Reading it
-                ' back from the form lets the next run start from the original variable count.
-                If LeadLagPredictorData = 1 Then
-                    PredictorData = PredictorInputFile.Text
-                    PredictorDataStartRow = CInt(PredictorStartRow.Text)
-                    PredictorDataVariables = CInt(InputVariables.Text)
-                End If
                 Button_Plot.Enabled = True
             Case 1
                 StatusLabel.Text = "Status:  Run Failed"
                 Button_Plot.Enabled = False
         End Select
+        ' The worker replaced PredictorDataVariables with the expanded count. Reading it
+        ' back from the form lets the next run start from the original variable count.
+        If LeadLagPredictorData = 1 Then
+            PredictorData = PredictorInputFile.Text
+            PredictorDataStartRow = CInt(PredictorStartRow.Text)
+            PredictorDataVariables = CInt(InputVariables.Text)
+        End If
+        SetRunInputsEnabled(True)
         RunButton.Enabled = True
         RunProgress.Value = 0
+    End Sub
+
+    Private Sub SetRunInputsEnabled(ByVal State As Boolean)
+        For Each Item As Control In New Control() {PredictorInputFileBrowse, PredictorStartRow, InputVariables, PredictorLeadLag, PredictandInputFileBrowse, PredictandStartRow, OutputFileBrowse, OutputHeader, AnalysisStartYear, AnalysisEndYear}
+            Item.Enabled = State
+        Next
+        For Each Item As Control In New Control() {PredictorLead5, PredictorLead4, PredictorLead3, PredictorLead2, PredictorLead1, Predictor0, PredictorLag1, PredictorLag2, PredictorLag3, PredictorLag4, PredictorLag5}
+            Item.Enabled = State And PredictorLeadLag.Checked
+        Next
     End Sub
 
     Private Sub CorrFunction_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
