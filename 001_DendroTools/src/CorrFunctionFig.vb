@@ -18,8 +18,9 @@ Public Class CorrFunctionFig
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
-        Dim Brush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
-        e.Graphics.FillRectangle(Brush, Me.ClientRectangle)
+        Using Brush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
+            e.Graphics.FillRectangle(Brush, Me.ClientRectangle)
+        End Using
     End Sub
 
     Private Sub CorrFunctionFig_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -77,11 +78,12 @@ Public Class CorrFunctionFig
         MonthNames(23) = "Dec (t)"
 
         'read the names of the target variables
+        Dim DataSR As StreamReader = Nothing
         Try
             ' The file is walked twice, here for the names and in DrawCorrelationsPlot for the
             ' values. Both walks assume two header lines, a start-year and an end-year line, then
             ' 28-line blocks per variable, so the two skip counts must change together.
-            Dim DataSR As StreamReader = New StreamReader(CorrFunction_OutputData)
+            DataSR = New StreamReader(CorrFunction_OutputData)
 
             Dim Line As String
             Dim Parts() As String
@@ -132,6 +134,7 @@ Public Class CorrFunctionFig
 
         Catch ex As Exception
             ' Close and Exit Sub keep the code below from selecting an item.
+            If DataSR IsNot Nothing Then DataSR.Close()
             MsgBox("Unable to read the output data.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
             Me.Close()
             Exit Sub
@@ -291,22 +294,22 @@ Public Class CorrFunctionFig
             FileName = SaveFileName.FileName
             ' The format follows the ending of the typed file name, not the filter the user
             ' picked.
-            If SaveFileName.FileName.EndsWith("bmp") Then
+            If SaveFileName.FileName.EndsWith("bmp", System.StringComparison.OrdinalIgnoreCase) Then
                 CorrelationPlot.SaveImage(FileName, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
-            If SaveFileName.FileName.EndsWith("emf") Then
+            If SaveFileName.FileName.EndsWith("emf", System.StringComparison.OrdinalIgnoreCase) Then
                 CorrelationPlot.SaveImage(FileName, System.Drawing.Imaging.ImageFormat.Emf)
             End If
-            If SaveFileName.FileName.EndsWith("gif") Then
+            If SaveFileName.FileName.EndsWith("gif", System.StringComparison.OrdinalIgnoreCase) Then
                 CorrelationPlot.SaveImage(FileName, System.Drawing.Imaging.ImageFormat.Gif)
             End If
-            If SaveFileName.FileName.EndsWith("jpg") Then
+            If SaveFileName.FileName.EndsWith("jpg", System.StringComparison.OrdinalIgnoreCase) Then
                 CorrelationPlot.SaveImage(FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
-            If SaveFileName.FileName.EndsWith("png") Then
+            If SaveFileName.FileName.EndsWith("png", System.StringComparison.OrdinalIgnoreCase) Then
                 CorrelationPlot.SaveImage(FileName, System.Drawing.Imaging.ImageFormat.Png)
             End If
-            If SaveFileName.FileName.EndsWith("tif") Then
+            If SaveFileName.FileName.EndsWith("tif", System.StringComparison.OrdinalIgnoreCase) Then
                 CorrelationPlot.SaveImage(FileName, System.Drawing.Imaging.ImageFormat.Tiff)
             End If
         End If
