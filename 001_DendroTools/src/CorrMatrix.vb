@@ -27,6 +27,7 @@ Public Class CorrMatrix
         ' at the top left to black at the bottom right shows behind them.
         Dim Gradient As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(Gradient, Me.ClientRectangle)
+        Gradient.Dispose()
 
     End Sub
 
@@ -44,7 +45,7 @@ Public Class CorrMatrix
         Dim InputFileDialog As New OpenFileDialog
         InputFileDialog.Title = "Select Input Data File"
         InputFileDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If InputFile.Text <> "" Then InputFileDialog.InitialDirectory = InputData
+        If InputFile.Text <> "" Then InputFileDialog.InitialDirectory = Path.GetDirectoryName(InputData)
         If InputFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             InputData = InputFileDialog.FileName
             InputFile.Text = InputData
@@ -159,6 +160,7 @@ Public Class CorrMatrix
             EntryError.SetError(EndYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StartRow) <> "" OrElse EntryError.GetError(Variables) <> "" OrElse EntryError.GetError(StartYear) <> "" OrElse EntryError.GetError(EndYear) <> "" Then Exit Sub
         If OutputData = "" Then
             EntryError.SetError(OutputFile, "Output dataset missing.")
             Exit Sub
@@ -214,6 +216,7 @@ Public Class CorrMatrix
         Dim YearValue As Integer
         Dim CorrMatrix_DataCopy(,) As Double
         Dim YearCounter As Integer
+        Dim YearsRead As Integer
         Dim CorrMatrix_RDataFileInput As StreamReader
         Dim VariablesLine As String
         Dim CorrMatrix_RScript As StreamReader
@@ -303,8 +306,9 @@ Public Class CorrMatrix
             End If
         Next
         PrintLine(1, VariablesLine)
+        YearsRead = YearCounter
         YearCounter = 0
-        For i = InputDataStartYear To InputDataEndYear
+        For i = 1 To YearsRead
             For j = 1 To InputVariables
                 If j = 1 Then
                     VariablesLine = CorrMatrix_DataCopy(YearCounter, j)
@@ -442,6 +446,7 @@ Public Class CorrMatrix
         Catch ex As Exception
             MsgBox("Error reading output from R: " & ex.Message & vbCrLf & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             CorrMatrix_Exception = 1
+            If CorrMatrix_RDataFileInput IsNot Nothing Then CorrMatrix_RDataFileInput.Close()
             FileClose(1)
             Exit Sub
         End Try
@@ -470,6 +475,7 @@ Public Class CorrMatrix
         Dim AnalyzeOutputInput As StreamReader
 
         'Executes after the workers run has completed
+        If e.Error IsNot Nothing Then CorrMatrix_Exception = 1
         Select Case CorrMatrix_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"
