@@ -12,7 +12,7 @@ Public Class DescriptiveStats
 #Region "Declarations"
 
     ''' <summary>
-    ''' Full path of the input file, also used as the dialog's initial directory on the next browse.
+    ''' Full path of the input file; its folder is used as the dialog's initial directory on the next browse.
     ''' </summary>
     Private InputData As String
 
@@ -56,6 +56,7 @@ Public Class DescriptiveStats
         ' The gradient runs diagonally from the top-left corner (DimGray) to the bottom-right
         ' corner (Black).
         e.Graphics.FillRectangle(Gradient, Me.ClientRectangle)
+        Gradient.Dispose()
 
     End Sub
 
@@ -85,7 +86,7 @@ Public Class DescriptiveStats
 
         ' Utilize the last-used input data directory as the initial directory in the open dialog...
         If InputFile.Text <> "" Then
-            OpenDialog.InitialDirectory = InputData
+            OpenDialog.InitialDirectory = Path.GetDirectoryName(InputData)
         End If
 
         ' Nothing changes when the dialog is cancelled, so the previous path is kept.
@@ -219,9 +220,15 @@ Public Class DescriptiveStats
             EntryError.SetError(StartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StartRow) <> "" Then
+            Exit Sub
+        End If
 
         If Variables.Text = "" Then
             EntryError.SetError(Variables, "Required input data information missing.")
+            Exit Sub
+        End If
+        If EntryError.GetError(Variables) <> "" Then
             Exit Sub
         End If
 
@@ -229,9 +236,15 @@ Public Class DescriptiveStats
             EntryError.SetError(StartYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StartYear) <> "" Then
+            Exit Sub
+        End If
 
         If EndYear.Text = "" Then
             EntryError.SetError(EndYear, "Required input data information missing.")
+            Exit Sub
+        End If
+        If EntryError.GetError(EndYear) <> "" Then
             Exit Sub
         End If
 
@@ -412,10 +425,11 @@ Public Class DescriptiveStats
         PrintLine(1, LocalString)
 
         ' Print the data for the analysis range...
+        Dim StoredRows As Integer = DataRow
         DataRow = 0
-        ' Writes exactly one line per year in the range, taking stored rows in the order they were
+        ' Writes one line per stored row, taking stored rows in the order they were
         ' read.
-        For LineItem = InputDataStartYear To InputDataEndYear
+        For LineItem = InputDataStartYear To InputDataStartYear + StoredRows - 1
             For VariableColumn = 1 To InputVariables
                 If VariableColumn = 1 Then
                     LocalString = CStr(LocalData(DataRow, VariableColumn))
@@ -627,6 +641,7 @@ Public Class DescriptiveStats
         Catch ex As Exception
             MsgBox("Error reading output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             DescriptiveStats_Exception = 1
+            TestStreamReader.Close()
             FileClose(1)
             Exit Sub
         End Try
@@ -661,6 +676,9 @@ Public Class DescriptiveStats
         ' This method is called when the backgroundWorker signals completion of processing.
 
         ' Check for error if successful condition...
+        If e.Error IsNot Nothing Then
+            DescriptiveStats_Exception = 1
+        End If
         Select Case DescriptiveStats_Exception
             ' DoWork sets 1 on each failure path it catches, so 0 means the output file was fully
             ' written.
