@@ -26,6 +26,7 @@ Public Class DoubleMass
         MyBase.OnPaint(e)
         Dim gradBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(gradBrush, Me.ClientRectangle)
+        gradBrush.Dispose()
     End Sub
     Private Sub DoubleMass_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' These match the designer text of Points and Probability, so a run with those boxes
@@ -54,7 +55,7 @@ Public Class DoubleMass
         If Not StartRow.Text = "" Then
             Try
                 ' Conversion from the text is implicit. On failure the field keeps its last valid
-                ' value, and the Run checks test only for empty text.
+                ' value, and the Run checks refuse it while the error is shown.
                 InputDataStartRow = StartRow.Text
             Catch ex As Exception
                 EntryError.SetError(StartRow, "Numerical values are the only valid characters.")
@@ -156,22 +157,27 @@ Public Class DoubleMass
             EntryError.SetError(StartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StartRow) <> "" Then Exit Sub
         If Variable1Column.Text = "" Then
             EntryError.SetError(Variable1Column, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(Variable1Column) <> "" Then Exit Sub
         If Variable2Column.Text = "" Then
             EntryError.SetError(Variable2Column, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(Variable2Column) <> "" Then Exit Sub
         If AnalysisStartYear.Text = "" Then
             EntryError.SetError(AnalysisStartYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(AnalysisStartYear) <> "" Then Exit Sub
         If AnalysisEndYear.Text = "" Then
             EntryError.SetError(AnalysisEndYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(AnalysisEndYear) <> "" Then Exit Sub
         If DoubleMass_OutputData = "" Then
             EntryError.SetError(OutputFile, "Output dataset missing.")
             Exit Sub
@@ -188,10 +194,12 @@ Public Class DoubleMass
             EntryError.SetError(Points, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(Points) <> "" Then Exit Sub
         If Probability.Text = "" Then
             EntryError.SetError(Probability, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(Probability) <> "" Then Exit Sub
 
         ' Opening and closing the file right away checks that it can be read before the worker
         ' starts. File 1 is closed again so the worker can reuse it.
@@ -252,7 +260,12 @@ Public Class DoubleMass
         DoubleMass_RDataFile = DendroTools_RWorkingDirectory & "\DoubleMass_RData.txt"
         ' File number 1 is reused for every file in this method, so each file must be closed
         ' before the next FileOpen(1, ...).
-        FileOpen(1, DoubleMass_RDataFile, OpenMode.Output)
+        Try
+            FileOpen(1, DoubleMass_RDataFile, OpenMode.Output)
+        Catch
+            sr.Close()
+            Throw
+        End Try
 
         'read headers
         Try
@@ -297,7 +310,7 @@ Public Class DoubleMass
                             NegativePrompted = 1
                             'ask user if they want to continue
                             'answer will apply to subsequent instances of negative values
-                            ResponseCode = MsgBox("A negative value was detected in the input data.  While this is not the ideal situation for double mass analysis, Dendro Tools can continue by taking the absolute values of all negative numbers.  Do you want to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Dendro Tools")
+                            ResponseCode = MsgBox("A negative value was detected in the input data.  While this is not the ideal situation for double mass analysis, Dendro Tools can continue by taking the absolute values of all negative numbers.  Do you want to continue?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Dendro Tools")
                             If ResponseCode = vbNo Then
                                 DoubleMass_Exception = 1
                                 FileClose(1)
@@ -312,7 +325,7 @@ Public Class DoubleMass
                             If Variable2Value < 0 Then Variable2Value = Variable2Value * (-1)
                         End If
                     End If
-                    PrintLine(1, Year & vbTab & Variable1Value & vbTab & Variable2Value)
+                    PrintLine(1, Year & vbTab & Variable1Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbTab & Variable2Value.ToString(System.Globalization.CultureInfo.InvariantCulture))
                 End If
 
             Loop
@@ -360,7 +373,7 @@ Public Class DoubleMass
 
         'replace line 11 with the probability criterion setting
         DoubleMass_RScript.ReadLine()
-        PrintLine(1, "probabilitycriterion<-" & ProbabilityCriterion)
+        PrintLine(1, "probabilitycriterion<-" & ProbabilityCriterion.ToString(System.Globalization.CultureInfo.InvariantCulture))
 
         Do While DoubleMass_RScript.Peek <> -1
             LineIn = DoubleMass_RScript.ReadLine
@@ -451,6 +464,7 @@ Public Class DoubleMass
         Catch ex As Exception
             MsgBox("Error reading output from R: " & ex.Message & vbCrLf & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             DoubleMass_Exception = 1
+            If ROutputInfo IsNot Nothing Then ROutputInfo.Close()
             FileClose(1)
             Exit Sub
         End Try
@@ -474,6 +488,7 @@ Public Class DoubleMass
     End Sub
     Private Sub BackgroundRun_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then DoubleMass_Exception = 1
         Select Case DoubleMass_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"
