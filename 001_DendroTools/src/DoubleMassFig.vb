@@ -26,6 +26,7 @@ Public Class DoubleMassFig
         Dim LinGrBrush As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
 
         e.Graphics.FillRectangle(LinGrBrush, Me.ClientRectangle)
+        LinGrBrush.Dispose()
     End Sub
 
     Private Sub DoubleMassFig_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
@@ -52,7 +53,7 @@ Public Class DoubleMassFig
 
     Private Sub DrawDoubleMassPlot()
         Dim A() As String
-        Dim Reader As System.IO.StreamReader
+        Dim Reader As System.IO.StreamReader = Nothing
         Dim InputLine As String
         Dim TemporaryYear As Integer
         Dim ErrMsg As Exception
@@ -138,6 +139,7 @@ Public Class DoubleMassFig
             Reader.Close()
 
         Catch ErrMsg
+            If Reader IsNot Nothing Then Reader.Close()
             MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", vbCritical, "Dendro Tools")
             ' Exit Sub stops the title and series from being set from partly read data after a
             ' failed read.
@@ -152,7 +154,7 @@ Public Class DoubleMassFig
         DoubleMassPlot.ChartAreas(0).AxisY.Title = YVariable
         DoubleMassPlot.ChartAreas(0).AxisX.Title = XVariable
 
-        DoubleMassPlot.Series("MainSeries").Points.DataBindXY(XMainData, YMainData)
+        If DataCount > 0 Then DoubleMassPlot.Series("MainSeries").Points.DataBindXY(XMainData, YMainData)
         For Index = 0 To DataCount - 1
             ' Point Index matches array Index because DataBindXY adds points in array order.
             DoubleMassPlot.Series("MainSeries").Points(Index).ToolTip = YearsMainData(Index)
@@ -198,24 +200,24 @@ Public Class DoubleMassFig
 
         If (SaveFileDialog.ShowDialog() = DialogResult.OK) Then
             FilePath = SaveFileDialog.FileName
-            ' The extension test is case-sensitive. A name ending in none of these six extensions
+            ' The extension test ignores case. A name ending in none of these six extensions
             ' writes no file.
-            If SaveFileDialog.FileName.EndsWith("bmp") Then
+            If SaveFileDialog.FileName.EndsWith("bmp", System.StringComparison.OrdinalIgnoreCase) Then
                 DoubleMassPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
-            If SaveFileDialog.FileName.EndsWith("emf") Then
+            If SaveFileDialog.FileName.EndsWith("emf", System.StringComparison.OrdinalIgnoreCase) Then
                 DoubleMassPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Emf)
             End If
-            If SaveFileDialog.FileName.EndsWith("gif") Then
+            If SaveFileDialog.FileName.EndsWith("gif", System.StringComparison.OrdinalIgnoreCase) Then
                 DoubleMassPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Gif)
             End If
-            If SaveFileDialog.FileName.EndsWith("jpg") Then
+            If SaveFileDialog.FileName.EndsWith("jpg", System.StringComparison.OrdinalIgnoreCase) Then
                 DoubleMassPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
-            If SaveFileDialog.FileName.EndsWith("png") Then
+            If SaveFileDialog.FileName.EndsWith("png", System.StringComparison.OrdinalIgnoreCase) Then
                 DoubleMassPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Png)
             End If
-            If SaveFileDialog.FileName.EndsWith("tif") Then
+            If SaveFileDialog.FileName.EndsWith("tif", System.StringComparison.OrdinalIgnoreCase) Then
                 DoubleMassPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Tiff)
             End If
         End If
