@@ -20,6 +20,7 @@ Public Class ExtractGHCNMonthly
         Dim linGrBrush As Drawing2D.LinearGradientBrush = New _
             Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(linGrBrush, Me.ClientRectangle)
+        linGrBrush.Dispose()
     End Sub
     Private Sub ExtractGHCNMonthly_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The designer labels the units for precipitation, but temperature is checked at start, so
@@ -196,7 +197,15 @@ Public Class ExtractGHCNMonthly
             Case Is = 2
                 PrintLine(1, "Year" + vbTab + "Month" + vbTab + "Precip")
         End Select
-        Dim TemperatureFile As New IO.StreamReader(InputData)
+        Dim TemperatureFile As IO.StreamReader
+        Try
+            TemperatureFile = New IO.StreamReader(InputData)
+        Catch ex As Exception
+            MsgBox("Unable to read the input data.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
+            FileClose(1)
+            ExtractGHCNMonthly_Exception = 1
+            Exit Sub
+        End Try
         Dim XString As String
         Dim StartCharacter As Integer = 0
 
@@ -214,6 +223,7 @@ Public Class ExtractGHCNMonthly
         Dim StationNumberLong As Long
         ' The first pass only counts the rows of the chosen station so the arrays can be sized.
         ' Every row must hold at least 11 characters.
+        Try
         While TemperatureFile.Peek <> -1
             XString = TemperatureFile.ReadLine
             CharacterArray = XString.ToCharArray
@@ -237,6 +247,13 @@ Public Class ExtractGHCNMonthly
                 FileRowCount = FileRowCount + 1
             End If
         End While
+        Catch ex As Exception
+            MsgBox("Error reading the temperature data file.  Make sure the row where the data start is correct.", MsgBoxStyle.Critical, "Dendro Tools")
+            TemperatureFile.Close()
+            FileClose(1)
+            ExtractGHCNMonthly_Exception = 1
+            Exit Sub
+        End Try
         If StationNumberFound = 0 Then
             MsgBox("Unable to locate station number.  Recheck the station number.", MsgBoxStyle.Critical, "Dendro Tools")
             TemperatureFile.Close()
