@@ -13,11 +13,12 @@ Public Class ExtractUSHCNMonthly
 
         ' The gradient runs from top-left to bottom-right across the client area and is repainted
         ' on every OnPaint.
-        Dim myBrush As New Drawing2D.LinearGradientBrush(New Point(0, 0),
+        Using myBrush As New Drawing2D.LinearGradientBrush(New Point(0, 0),
         New Point(Me.ClientSize.Width, Me.ClientSize.Height),
         Color.DimGray,
         Color.Black)
-        e.Graphics.FillRectangle(myBrush, Me.ClientRectangle)
+            e.Graphics.FillRectangle(myBrush, Me.ClientRectangle)
+        End Using
 
     End Sub
 
@@ -116,6 +117,8 @@ Public Class ExtractUSHCNMonthly
             Exit Sub
         ElseIf StartRow.Text = "" Then
             EntryError.SetError(StartRow, "Required input data information missing.")
+            Exit Sub
+        ElseIf EntryError.GetError(StartRow) <> "" Then
             Exit Sub
         ElseIf OutputData = "" Then
             EntryError.SetError(OutputFile, "Output dataset missing.")
