@@ -18,6 +18,7 @@ Public Class GapCheckFill
         MyBase.OnPaint(e)
         Dim linearBrush As System.Drawing.Drawing2D.LinearGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(linearBrush, Me.ClientRectangle)
+        linearBrush.Dispose()
     End Sub
     Private Sub GapCheckFill_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.DendroToolsHelp.HelpNamespace = DendroTools_UsersGuide
@@ -98,6 +99,9 @@ Public Class GapCheckFill
         End If
         If StartRow.Text = "" Then
             EntryError.SetError(StartRow, "Required input data information missing.")
+            Exit Sub
+        End If
+        If EntryError.GetError(StartRow) <> "" Then
             Exit Sub
         End If
         If DataColumns.Text = "" Then
@@ -217,13 +221,19 @@ Public Class GapCheckFill
         End Try
 
         ' Read the header (first line) and save it to the output
-        CurrentLine = InputDataReader.ReadLine
-        PrintLine(1, CurrentLine)
-        InputDataCheckingRow = InputDataCheckingRow + 1
-        ' The percent is rows done over rows total, rounded by CType. For example, 3 of 200 rows
-        ' gives 1.5, which becomes 2.
-        HeadCurrentDateCheck = CType(((InputDataCheckingRow / InputDataTotalRows) * 100), Integer)
-        BackgroundRun.ReportProgress(HeadCurrentDateCheck)
+        Try
+            CurrentLine = InputDataReader.ReadLine
+            PrintLine(1, CurrentLine)
+            InputDataCheckingRow = InputDataCheckingRow + 1
+            ' The percent is rows done over rows total, rounded by CType. For example, 3 of 200 rows
+            ' gives 1.5, which becomes 2.
+            HeadCurrentDateCheck = CType(((InputDataCheckingRow / InputDataTotalRows) * 100), Integer)
+            BackgroundRun.ReportProgress(HeadCurrentDateCheck)
+        Catch ex As Exception
+            InputDataReader.Close()
+            FileClose(1)
+            Throw
+        End Try
 
         ' Start with daily
         If InputDataType = 1 Then
@@ -251,7 +261,7 @@ Public Class GapCheckFill
                         ' Designate the next row in the file as CheckNextDate; the current line read as CheckCurrentDate
                         ' if CheckDay  <> CheckNextDate  (and this is not the first or last rows of the file), then need to 
                         ' write blank records for the missing day(s) until the current date is reached.  Then write the current line
-                        CheckNextDate = DateValue(CheckMonth & "/" & CheckDay & "/" & CheckYear)
+                        CheckNextDate = New Date(CheckYear, CheckMonth, CheckDay)
 
                         ' Each missing day between the previous date and this row gets a -99 row.
                         ' For example, 2001/3/5 followed by 2001/3/8 writes 3/6 and 3/7 and adds 2
@@ -259,7 +269,7 @@ Public Class GapCheckFill
                         If CurrentDateCheck.AddDays(1) <> CheckNextDate Then
                             CurrentDateFill = CurrentDateCheck.AddDays(1)
 
-                            Do Until CurrentDateFill = CheckNextDate
+                            Do Until CurrentDateFill >= CheckNextDate
                                 ' Create the fill string
                                 CheckYear = CurrentDateFill.Year
                                 CheckMonth = CurrentDateFill.Month
@@ -286,7 +296,7 @@ Public Class GapCheckFill
                     End If
                     If CheckFirst = 0 Then
                         CheckFirst = 1
-                        CheckNextDate = DateValue(CheckMonth & "/" & CheckDay & "/" & CheckYear)
+                        CheckNextDate = New Date(CheckYear, CheckMonth, CheckDay)
                         ' The first daily row is padded back to day 1 of its month. For example, a
                         ' first row of 1990/4/5 writes rows for 4/1 to 4/4 and adds 4 to Gaps.
                         If CheckDay <> 1 Then
@@ -346,14 +356,14 @@ Public Class GapCheckFill
 
                         ' Monthly dates are pinned to day 1 so AddMonths steps evenly. For
                         ' example, 1990/11 followed by 1991/2 fills 1990/12 and 1991/1.
-                        CheckNextDate = DateValue(CheckMonth & "/1/" & CheckYear)
+                        CheckNextDate = New Date(CheckYear, CheckMonth, 1)
 
                         If CurrentDateCheck.AddMonths(1) <> CheckNextDate Then
                             CurrentDateFill = CurrentDateCheck.AddMonths(1)
 
                             ' Create the fill string
 
-                            Do Until CurrentDateFill = CheckNextDate
+                            Do Until CurrentDateFill >= CheckNextDate
 
                                 CheckYear = CurrentDateFill.Year
                                 CheckMonth = CurrentDateFill.Month
@@ -379,7 +389,7 @@ Public Class GapCheckFill
                     ' whatever month it starts in.
                     If CheckFirst = 0 Then
                         CheckFirst = 1
-                        CurrentDateCheck = DateValue(CheckMonth & "/1/" & CheckYear)
+                        CurrentDateCheck = New Date(CheckYear, CheckMonth, 1)
                         PrintLine(1, CurrentLine)
                     End If
 
@@ -408,6 +418,9 @@ Public Class GapCheckFill
         Me.RunProgress.Value = e.ProgressPercentage
     End Sub
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            GapCheckFill_Exception = 1
+        End If
         Select Case GapCheckFill_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully..." & "Number of Gaps = " & Gaps
