@@ -16,6 +16,11 @@ Public Class Driver
     ''' publishes it.</summary>
     Public Shared ReadOnly Web As String = Serve()
 
+    ''' <summary>The folder the programs take as their own: the running executable's, which holds
+    ''' settings.dat, the R templates and the settings program.</summary>
+    Public Shared ReadOnly Install As String = Application.StartupPath
+    Public Shared ReadOnly SettingsFile As String = IO.Path.Combine(Install, "settings.dat")
+
     Public ReadOnly Folder As String
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>Paths typed, in turn, into the file dialogs the program opens.</summary>
@@ -23,17 +28,18 @@ Public Class Driver
     Public Window As DendroTools.Main
     Private WithEvents Answerer As New Timer With {.Interval = 100}
 
-    ''' <summary>A fresh run folder, made the current directory, holding the R templates, the R
-    ''' working folder and settings.dat with the given lines (none: no settings.dat).</summary>
+    ''' <summary>A fresh run folder, made the current directory, holding the R working folder; the
+    ''' R templates and settings.dat with the given lines (none: no settings.dat) go to Install.</summary>
     Public Sub New(ParamArray settings As String())
         Folder = IO.Path.Combine(IO.Path.GetTempPath(), "dendrotools-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(IO.Path.Combine(Folder, "C:", "DendroToolsR"))
         For Each Template As String In Directory.GetFiles(Repo, "*.R", SearchOption.AllDirectories)
             If Template.Contains(IO.Path.DirectorySeparatorChar & "R" & IO.Path.DirectorySeparatorChar) Then
-                File.Copy(Template, IO.Path.Combine(Folder, IO.Path.GetFileName(Template)))
+                File.Copy(Template, IO.Path.Combine(Install, IO.Path.GetFileName(Template)), True)
             End If
         Next
-        If settings.Length > 0 Then File.WriteAllLines(IO.Path.Combine(Folder, "settings.dat"), settings)
+        File.Delete(SettingsFile)
+        If settings.Length > 0 Then File.WriteAllLines(SettingsFile, settings)
         Directory.SetCurrentDirectory(Folder)
         Answerer.Start()
     End Sub

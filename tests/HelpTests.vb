@@ -11,7 +11,7 @@ Public Class HelpTests
             Settings.Show()
             Run.Choose(Settings.RscriptFileBrowse, Driver.Rscript)
             Settings.SaveSettings.PerformClick()
-            Assert.Equal({Driver.Rscript, "PNG"}, File.ReadAllLines(Run.Path("settings.dat")))
+            Assert.Equal({Driver.Rscript, "PNG"}, File.ReadAllLines(Driver.SettingsFile))
             ' lmtest and psych are installed; dplR cannot be had here, so nothing is installed.
             Assert.Equal("Dendro Tools verified that all required packages are installed.", Run.Messages.Single())
             Assert.False(Application.OpenForms.OfType(Of DendroToolsSettings.CheckPackages).Any())

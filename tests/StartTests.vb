@@ -29,7 +29,7 @@ Public Class StartTests
             Assert.Empty(Run.Messages)
             Assert.Equal(Driver.Rscript, DendroTools.RScriptLocation)
             Assert.Equal(1, DendroTools.ImageDefault)
-            Assert.Equal(Run.Folder, DendroTools.DendroTools_Directory)
+            Assert.Equal(Driver.Install, DendroTools.DendroTools_Directory)
         End Using
     End Sub
 
@@ -38,7 +38,7 @@ Public Class StartTests
         Using Run As New Driver()
             Run.Start()
             Assert.Contains("unable to open", Run.Messages.Single())
-            Assert.Equal({"Nada", "PNG"}, File.ReadAllLines(Run.Path("settings.dat")))
+            Assert.Equal({"Nada", "PNG"}, File.ReadAllLines(Driver.SettingsFile))
         End Using
     End Sub
 
@@ -51,7 +51,7 @@ Public Class StartTests
             Settings.RscriptFileBrowse.PerformClick()
             Settings.ImageJPEG.Checked = True
             Settings.SaveSettings.PerformClick()
-            Assert.Equal({Driver.Rscript, "JPG"}, File.ReadAllLines(Run.Path("settings.dat")))
+            Assert.Equal({Driver.Rscript, "JPG"}, File.ReadAllLines(Driver.SettingsFile))
             Assert.Contains("could not establish a connection", Run.Messages.Single())
         End Using
     End Sub
@@ -77,7 +77,7 @@ Public Class StartTests
     <Fact>
     Public Sub EditSettingsRunsTheSettingsProgramAndRereadsItsFile()
         Using Run As New Driver("Nada", "PNG")
-            File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DendroToolsSettings.exe"), Run.Path("DendroToolsSettings.exe"))
+            File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DendroToolsSettings.exe"), IO.Path.Combine(Driver.Install, "DendroToolsSettings.exe"), True)
             Run.Start()
             ' Stands in for the user: once the settings program's window is up, its file is saved
             ' and the program is closed.
@@ -89,7 +89,7 @@ Public Class StartTests
                         Settings = Process.GetProcesses().FirstOrDefault(Function(P) CommandLine(P).Contains("DendroToolsSettings.exe"))
                     Loop
                     Threading.Thread.Sleep(2000)
-                    File.WriteAllLines(Run.Path("settings.dat"), {Driver.Rscript, "GIF"})
+                    File.WriteAllLines(Driver.SettingsFile, {Driver.Rscript, "GIF"})
                     Settings.Kill()
                 End Sub) With {.IsBackground = True}
             User.Start()

@@ -8,9 +8,8 @@ Public Class Main
 		'Set up global variables
 		MainParent = Me
 		' The working directory is not always the folder holding the executable, so the user's
-		' guide path and the relative "settings.dat" opened below both depend on how the program
-		' was started.
-		DendroTools_Directory = Directory.GetCurrentDirectory
+		' guide path and "settings.dat" are both built from the executable's folder instead.
+		DendroTools_Directory = Application.StartupPath
 		DendroTools_UsersGuide = DendroTools_Directory & "\" & "DendroToolsUG.chm"
 		DendroTools_RWorkingDirectory = "C:\DendroToolsR"
 
@@ -23,7 +22,7 @@ Public Class Main
 			' "settings.dat" has two lines: the Rscript path (or "None" or "Nada"), then an image
 			' format code. File number 1 is shared by every read and write in this class, so it
 			' must be closed before it is opened again.
-			FileOpen(1, "settings.dat", OpenMode.Input)
+			FileOpen(1, DendroTools_Directory & "\" & "settings.dat", OpenMode.Input)
 			TempCurrentPos = LineInput(1)
 			' "None" is treated as a first run and "Nada" as a restored file. The Catch block
 			' below writes "Nada", so the next start after a reset shows the second message.
@@ -68,7 +67,7 @@ Public Class Main
 			FileClose(1)
 
 			'reset settings (this will happen the first time the application is used, also)
-			FileOpen(1, "settings.dat", OpenMode.Output)
+			FileOpen(1, DendroTools_Directory & "\" & "settings.dat", OpenMode.Output)
 			' These two lines keep the same two-line layout that Main_Load and the settings menu
 			' read back.
 			PrintLine(1, "Nada")
@@ -128,7 +127,7 @@ Public Class Main
 		TempProcess.Dispose()
 
 		'set variables according to recently read settings
-		FileOpen(1, "settings.dat", OpenMode.Input)
+		FileOpen(1, DendroTools_Directory & "\" & "settings.dat", OpenMode.Input)
 		' "None" and "Nada" both clear the path here. Unlike Main_Load, the path is not checked
 		' with File.Exists.
 		TempString = LineInput(1)
@@ -378,8 +377,8 @@ Public Class Main
 	End Sub
 
 	''' <summary>
-	''' Process.Start hands the .chm path to its associated viewer. The path depends on the working
-	''' directory captured at load.
+	''' Process.Start hands the .chm path to its associated viewer. The path is built from the
+	''' executable's folder at load.
 	''' </summary>
 	Private Sub UsersGuideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsersGuideToolStripMenuItem.Click
 
