@@ -29,6 +29,7 @@ Public Class PCA
         MyBase.OnPaint(e)
         Dim gBrush As Drawing2D.LinearGradientBrush = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(gBrush, Me.ClientRectangle)
+        gBrush.Dispose()
     End Sub
 
     Private Sub PCA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -296,6 +297,7 @@ Public Class PCA
             ' from columns 1 to InputDataVariables, so the header needs at least that many fields
             ' after the first.
             LineArray = InputLine.Split(vbTab)
+            If LineArray.Length <= InputDataVariables Then Throw New IndexOutOfRangeException()
         Catch ex As Exception
             MsgBox("Error reading the input data near the header.  Make sure the data start row is correct.", CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle), "Dendro Tools")
             PCA_Exception = 1
@@ -425,6 +427,7 @@ Public Class PCA
         'Show the R Output
         'Input Data File - Initialize an output data file for the loadings and scores
         FileLocationMark = PCA_OutputData.LastIndexOf(".")
+        If FileLocationMark = -1 Then FileLocationMark = PCA_OutputData.Length
 
         ' The tag is inserted before the last dot of the whole path. For example, results.txt
         ' gives "results Loadings.txt" and "results Scores.txt".
@@ -474,9 +477,10 @@ Public Class PCA
 
         'Read the R data outputs
         'Eigenvalues
+        Dim PCA_OutputEigen As StreamReader = Nothing
         Try
             PCA_ROutputEigen = DendroTools_RWorkingDirectory & "\PCA_ROutEigen.txt"
-            Dim PCA_OutputEigen As StreamReader = New StreamReader(PCA_ROutputEigen)
+            PCA_OutputEigen = New StreamReader(PCA_ROutputEigen)
             Select Case RotateVarimax
                 Case 0
                     InputLine = PCA_OutputEigen.ReadLine()
@@ -536,6 +540,7 @@ Public Class PCA
             PCA_OutputEigen.Close()
         Catch ex As Exception
             MsgBox("Error reading eigen output from R: " & ex.Message & vbCrLf & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle), "Dendro Tools")
+            If PCA_OutputEigen IsNot Nothing Then PCA_OutputEigen.Close()
             PCA_Exception = 1
             FileClose(1)
             FileClose(2)
@@ -641,6 +646,7 @@ Public Class PCA
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
         ' PCA_Exception is set by the worker and read here after it finishes. The Display strings
         ' are built on the worker and put into the text boxes only here, on the UI thread.
+        If e.Error IsNot Nothing Then PCA_Exception = 1
         Select Case PCA_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"
