@@ -8,8 +8,9 @@ Public Class PCAFigEigen
         MyBase.OnPaint(e)
         ' The labels and check boxes are transparent with white text, so they rely on this dark
         ' gradient, which runs from the top-left to the bottom-right corner.
-        Dim rectangleBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
-        e.Graphics.FillRectangle(rectangleBrush, Me.ClientRectangle)
+        Using rectangleBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
+            e.Graphics.FillRectangle(rectangleBrush, Me.ClientRectangle)
+        End Using
     End Sub
 
     Private Sub PCAFigEigen_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
@@ -63,7 +64,7 @@ Public Class PCAFigEigen
         Try
             ' The file is read again on every change of the selected data, so each redraw reflects
             ' the file's current contents.
-            Dim InFile As New StreamReader(PCA_OutputData)
+            Using InFile As New StreamReader(PCA_OutputData)
             Dim Counter As Integer = 1
             Dim linetext As String
             ' The first three lines are a header. Only the first, which holds the series names, is
@@ -95,6 +96,7 @@ Public Class PCAFigEigen
                 NumLines += 1
             End While
             InFile.Close()
+            End Using
 
         Catch ex As Exception
             ' After a read failure the window closes without plotting.
