@@ -11,6 +11,7 @@ Public Class PCAFigLoadings
 
         Dim bg As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(bg, Me.ClientRectangle)
+        bg.Dispose()
 
     End Sub
     Private Sub PCAFigLoadings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -179,24 +180,24 @@ Public Class PCAFigLoadings
 
         If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             SaveImageName = SaveFileDialog1.FileName
-            ' The format follows the typed name's ending, not the chosen filter; the test is
-            ' case-sensitive, so a name ending in "PNG" or any other ending writes no file.
-            If SaveFileDialog1.FileName.EndsWith("bmp") Then
+            ' The format follows the typed name's ending, not the chosen filter; the test
+            ' ignores case, and any other ending writes no file.
+            If SaveFileDialog1.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                 LoadingsPlot.SaveImage(SaveImageName, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
-            If SaveFileDialog1.FileName.EndsWith("emf") Then
+            If SaveFileDialog1.FileName.EndsWith("emf", StringComparison.OrdinalIgnoreCase) Then
                 LoadingsPlot.SaveImage(SaveImageName, System.Drawing.Imaging.ImageFormat.Emf)
             End If
-            If SaveFileDialog1.FileName.EndsWith("gif") Then
+            If SaveFileDialog1.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                 LoadingsPlot.SaveImage(SaveImageName, System.Drawing.Imaging.ImageFormat.Gif)
             End If
-            If SaveFileDialog1.FileName.EndsWith("jpg") Then
+            If SaveFileDialog1.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
                 LoadingsPlot.SaveImage(SaveImageName, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
-            If SaveFileDialog1.FileName.EndsWith("png") Then
+            If SaveFileDialog1.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
                 LoadingsPlot.SaveImage(SaveImageName, System.Drawing.Imaging.ImageFormat.Png)
             End If
-            If SaveFileDialog1.FileName.EndsWith("tif") Then
+            If SaveFileDialog1.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
                 LoadingsPlot.SaveImage(SaveImageName, System.Drawing.Imaging.ImageFormat.Tiff)
             End If
         End If
