@@ -16,6 +16,7 @@ Public Class PCAFigScores
         ' transparent labels and check boxes.
         brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(brush, Me.ClientRectangle)
+        brush.Dispose()
     End Sub
 
     Private Sub PCAFigScores_Load(sender As Object, e As EventArgs) Handles MyBase.Load
