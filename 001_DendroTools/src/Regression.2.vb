@@ -10,10 +10,11 @@ Partial Public Class Regression
         ' runs from DimGray at the top-left corner to Black at the bottom-right corner of the
         ' client area.
         MyBase.OnPaint(e)
-        Dim linearBrush As New Drawing2D.LinearGradientBrush(New Point(0, 0), _
+        Using linearBrush As New Drawing2D.LinearGradientBrush(New Point(0, 0), _
                                                                New Point(Me.ClientSize.Width, Me.ClientSize.Height), _
                                                                Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(linearBrush, Me.ClientRectangle)
+        End Using
     End Sub
 
     Private Sub Regression_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
