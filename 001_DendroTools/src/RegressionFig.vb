@@ -24,6 +24,7 @@ Public Class RegressionFig
         ' and check boxes use transparent backs and white text over it.
         Dim TheBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(TheBrush, Me.ClientRectangle)
+        TheBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -40,8 +41,9 @@ Public Class RegressionFig
         'Read the regression output data file and save the data for displaying
 
         'First read the output file to obtain the Calibration/Verification means and the Reconstruction mean, as well as the B0 and B1 coefficients
+        Dim MyReader As System.IO.StreamReader = Nothing
         Try
-            Dim MyReader As New System.IO.StreamReader(Regression_OutputData)
+            MyReader = New System.IO.StreamReader(Regression_OutputData)
             Dim RecordCount As Integer = 1
             Dim RotatedDataLine As String
             Dim DataLine As String()
@@ -117,6 +119,9 @@ Public Class RegressionFig
             MyReader.Close()
 
         Catch ex As Exception
+            If MyReader IsNot Nothing Then
+                MyReader.Close()
+            End If
             MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
             Me.Close()
             Exit Sub
@@ -389,22 +394,22 @@ Public Class RegressionFig
             Dim savepath As String
             savepath = MySaveFileDialog.FileName
             ' The image format follows the ending of the typed file name, not the selected filter.
-            If MySaveFileDialog.FileName.EndsWith("bmp") Then
+            If MySaveFileDialog.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                 RegressionPlot.SaveImage(savepath, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
-            If MySaveFileDialog.FileName.EndsWith("emf") Then
+            If MySaveFileDialog.FileName.EndsWith("emf", StringComparison.OrdinalIgnoreCase) Then
                 RegressionPlot.SaveImage(savepath, System.Drawing.Imaging.ImageFormat.Emf)
             End If
-            If MySaveFileDialog.FileName.EndsWith("gif") Then
+            If MySaveFileDialog.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                 RegressionPlot.SaveImage(savepath, System.Drawing.Imaging.ImageFormat.Gif)
             End If
-            If MySaveFileDialog.FileName.EndsWith("jpg") Then
+            If MySaveFileDialog.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
                 RegressionPlot.SaveImage(savepath, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
-            If MySaveFileDialog.FileName.EndsWith("png") Then
+            If MySaveFileDialog.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
                 RegressionPlot.SaveImage(savepath, System.Drawing.Imaging.ImageFormat.Png)
             End If
-            If MySaveFileDialog.FileName.EndsWith("tif") Then
+            If MySaveFileDialog.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
                 RegressionPlot.SaveImage(savepath, System.Drawing.Imaging.ImageFormat.Tiff)
             End If
         End If
