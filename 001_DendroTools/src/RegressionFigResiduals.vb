@@ -18,6 +18,7 @@ Public Class RegressionFigResiduals
 		MyBase.onpaint(e)
 		Dim b As LinearGradientBrush = New LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.DimGray, Color.Black)
 		e.Graphics.FillRectangle(b, Me.ClientRectangle)
+		b.Dispose()
 	End Sub
 
 	''' <summary>
@@ -28,7 +29,7 @@ Public Class RegressionFigResiduals
 	Private Sub RegressionFigResiduals_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
 		DendroToolsHelp.HelpNamespace = DendroTools_UsersGuide   'Viewing help
-		Dim FileContents As StreamReader, VariableNames As String
+		Dim FileContents As StreamReader = Nothing, VariableNames As String
 		Dim SplitLine() As String, ReadLineElement As String
 
 		Try
@@ -106,6 +107,7 @@ Public Class RegressionFigResiduals
 			FileContents.Close()
 
 		Catch Except As Exception
+			If FileContents IsNot Nothing Then FileContents.Close()
 			MsgBox("Unable to read the output residuals data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
 			Me.Close()
 			Exit Sub
