@@ -25,13 +25,14 @@ Public Class ReturnTime
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
 
-        Dim gradientBrush As _
+        Using gradientBrush As _
             New System.Drawing.Drawing2D.LinearGradientBrush( _
                 New Point(0, 0), _
                 New Point(ClientSize.Width, ClientSize.Height), _
                 Color.DimGray, _
                 Color.Black)
-        e.Graphics.FillRectangle(gradientBrush, Me.ClientRectangle)
+            e.Graphics.FillRectangle(gradientBrush, Me.ClientRectangle)
+        End Using
     End Sub
 
     Private Sub ReturnTime_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
