@@ -27,13 +27,14 @@ Public Class ReturnTimeFig
 
         'Fill the form's background
         e.Graphics.FillRectangle(myBrush, ClientRectangle)
+        myBrush.Dispose()
     End Sub 'OnPaint
 
     Private Sub ReturnTimeFig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         DendroToolsHelp.HelpNamespace = DendroTools_UsersGuide
         Dim i As Integer
         Dim StringsEntry() As String
-        Dim TempStreamReader As IO.StreamReader
+        Dim TempStreamReader As IO.StreamReader = Nothing
         Dim StringRead As String
 
         Try 'Scans file and enters into charting arrays
@@ -73,6 +74,7 @@ Public Class ReturnTimeFig
 
         Catch ex As Exception
             MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
+            If TempStreamReader IsNot Nothing Then TempStreamReader.Close()
             ' Closing inside Load still needs Exit Sub so the plot is not drawn.
             Me.Close()
             Exit Sub
