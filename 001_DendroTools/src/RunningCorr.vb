@@ -26,6 +26,7 @@ Public Class RunningCorr
                     New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), _
                     Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(Background, Me.ClientRectangle)
+        Background.Dispose()
     End Sub
 
     Private Sub RunningCorr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -180,16 +181,19 @@ Public Class RunningCorr
             EntryError.SetError(StartYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StartYear) <> "" Then Exit Sub
 
         If EndYear.Text = "" Then
             EntryError.SetError(EndYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(EndYear) <> "" Then Exit Sub
 
         If WindowSize.Text = "" Then
             EntryError.SetError(WindowSize, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(WindowSize) <> "" Then Exit Sub
 
         Try
             ' The file is opened and closed at once only to prove it can be read before the worker
@@ -237,6 +241,9 @@ Public Class RunningCorr
         Dim TotalRunCount As Integer = 5
         Dim ProgressAmount As Integer
 
+        'Dimension input data
+        Dim RunningCorrInput(InputDataEndYear - InputDataStartYear, 2) As Double
+
         InputDataOpen = New System.IO.StreamReader(InputData)
 
         'Skip rows that are to be ignored (user selected).
@@ -245,9 +252,6 @@ Public Class RunningCorr
                 InputDataLine = InputDataOpen.ReadLine
             Next
         End If
-
-        'Dimension input data
-        Dim RunningCorrInput(InputDataEndYear - InputDataStartYear, 2) As Double
 
         'Read header information
         Try
@@ -415,10 +419,10 @@ Public Class RunningCorr
         DisplayCorrelations = DisplayCorrelations & vbNewLine & "Window Size (Years):" & ControlChars.Tab & InputWindowSize
         DisplayCorrelations = DisplayCorrelations & vbNewLine
 
+        Dim RunFunctionOpen As System.IO.StreamReader = Nothing
         Try
             'Write the R output
             RunningCorr_ROutput = DendroTools_RWorkingDirectory & "\RunningCorr_ROutData.txt"
-            Dim RunFunctionOpen As System.IO.StreamReader
             RunFunctionOpen = New System.IO.StreamReader(RunningCorr_ROutput)
 
             'Read in the header, don't print it (Reset to blank later).
@@ -463,6 +467,7 @@ Public Class RunningCorr
             ROutputReadException = ex
             MsgBox("Error reading output from R: " & ROutputReadException.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             RunningCorr_Exception = 1
+            If RunFunctionOpen IsNot Nothing Then RunFunctionOpen.Close()
             FileClose(1)
             Exit Sub
         End Try
@@ -490,6 +495,10 @@ Public Class RunningCorr
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then
+            MsgBox("Error during the run: " & e.Error.Message, MsgBoxStyle.Critical, "Dendro Tools")
+            RunningCorr_Exception = 1
+        End If
         ' Only 0 and 1 are ever assigned, so these two cases cover every outcome.
         Select Case RunningCorr_Exception
             Case 0
