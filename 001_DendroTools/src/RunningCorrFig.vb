@@ -25,6 +25,7 @@ Public Class RunningCorrFig
             Color.DimGray, _
             Color.Black)
         e.Graphics.FillRectangle(myBrush, Me.ClientRectangle)
+        myBrush.Dispose()
     End Sub
 
     '-------------------------------------------------------------------------------------------------
@@ -35,7 +36,7 @@ Public Class RunningCorrFig
         Me.DendroToolsHelp.HelpNamespace = DendroTools_UsersGuide
 
         Dim vals As String()
-        Dim header1 As StreamReader
+        Dim header1 As StreamReader = Nothing
         Dim line As String
         Dim DataCount As Integer
 
@@ -80,10 +81,12 @@ Public Class RunningCorrFig
             Loop
             ' TotalData equals the length of every array and bounds the tooltip loop.
             TotalData = DataCount
+            If DataCount = 0 Then Throw New InvalidDataException()
 
             header1.Close()
 
         Catch ex As Exception
+            If header1 IsNot Nothing Then header1.Close()
             MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, title:="Dendro Tools")
             ' Exit Sub keeps DrawRunningCorrPlot from running on partly read arrays.
             Me.Close()
@@ -252,24 +255,24 @@ Public Class RunningCorrFig
 
         If SaveImage.ShowDialog() = DialogResult.OK Then
             SaveImagePath = SaveImage.FileName
-            ' The format follows the file-name ending, compared case-sensitively. A name with none
+            ' The format follows the file-name ending, compared without regard to case. A name with none
             ' of these endings is not written.
-            If SaveImage.FileName.EndsWith("bmp") Then
+            If SaveImage.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                 RunningCorrPlot.SaveImage(SaveImagePath, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
-            If SaveImage.FileName.EndsWith("emf") Then
+            If SaveImage.FileName.EndsWith("emf", StringComparison.OrdinalIgnoreCase) Then
                 RunningCorrPlot.SaveImage(SaveImagePath, System.Drawing.Imaging.ImageFormat.Emf)
             End If
-            If SaveImage.FileName.EndsWith("gif") Then
+            If SaveImage.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                 RunningCorrPlot.SaveImage(SaveImagePath, System.Drawing.Imaging.ImageFormat.Gif)
             End If
-            If SaveImage.FileName.EndsWith("jpg") Then
+            If SaveImage.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
                 RunningCorrPlot.SaveImage(SaveImagePath, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
-            If SaveImage.FileName.EndsWith("png") Then
+            If SaveImage.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
                 RunningCorrPlot.SaveImage(SaveImagePath, System.Drawing.Imaging.ImageFormat.Png)
             End If
-            If SaveImage.FileName.EndsWith("tif") Then
+            If SaveImage.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
                 RunningCorrPlot.SaveImage(SaveImagePath, System.Drawing.Imaging.ImageFormat.Tiff)
             End If
         End If
