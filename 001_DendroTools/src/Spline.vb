@@ -14,6 +14,7 @@ Public Class Spline
         Dim MyBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.DimGray, Color.Black)
 
         e.Graphics.FillRectangle(MyBrush, Me.ClientRectangle)
+        MyBrush.Dispose()
 
     End Sub
     Private Sub Spline_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
@@ -138,11 +139,13 @@ Public Class Spline
             EntryError.SetError(StartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StartRow) <> "" Then Exit Sub
 
         If Column.Text = "" Then
             EntryError.SetError(Column, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(Column) <> "" Then Exit Sub
 
         If NYearSplines.Text = "" Then
             EntryError.SetError(NYearSplines, "Required input data information missing.")
@@ -213,7 +216,7 @@ Public Class Spline
         RunButton.Enabled = False
 
         'run background worker to do all sorts of stuff
-        BackgroundRun.RunWorkerAsync()
+        BackgroundRun.RunWorkerAsync(Spline_OutputData)
 
     End Sub
     Private Sub BackgroundRun_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundRun.DoWork
@@ -446,7 +449,7 @@ Public Class Spline
 
             ' The whole input was read into memory before this point, so the output file is opened
             ' only after reading is finished.
-            FileOpen(1, Spline_OutputData, OpenMode.Output)
+            FileOpen(1, CStr(e.Argument), OpenMode.Output)
             PrintLine(1, OutputDataHeader)
             PrintLine(1, "")
         Catch ex As Exception
@@ -528,6 +531,7 @@ Public Class Spline
                    "If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             Spline_Exception = 1
             FileClose(1)
+            If SplineRDataFile IsNot Nothing Then SplineRDataFile.Close()
 
             Exit Sub
 
@@ -556,6 +560,7 @@ Public Class Spline
 
     End Sub
     Private Sub BackgroundRun_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then Spline_Exception = 1
         Select Case Spline_Exception
             Case 0
 
