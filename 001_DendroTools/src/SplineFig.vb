@@ -21,6 +21,7 @@ Public Class SplineFig
         ' them.
         Dim LBrush As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(LBrush, Me.ClientRectangle)
+        LBrush.Dispose()
     End Sub
     Private Sub SplineFig_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim i As Integer
@@ -190,6 +191,7 @@ Public Class SplineFig
                 TempSpline = Fix(TempSpline)
                 StartYear = CInt(TempSpline * 100)
                 PrimaryTickSeparation = StartYear + StepSeparation
+                If PrimaryTickSeparation < PlotStartYear Then PrimaryTickSeparation = PrimaryTickSeparation + StepSeparation
             Else : PrimaryTickSeparation = StartYear
             End If
         End If
@@ -255,23 +257,23 @@ Public Class SplineFig
         If ImageSaveWindow.ShowDialog = Windows.Forms.DialogResult.OK Then
             FileNameString = ImageSaveWindow.FileName
             ' The format follows the file name's ending, not the chosen filter. The match is
-            ' case-sensitive, so a name without one of these lowercase endings writes no file.
-            If ImageSaveWindow.FileName.EndsWith("bmp") Then
+            ' case-insensitive, so only a name without one of these endings writes no file.
+            If ImageSaveWindow.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                 SplineTimeSeriesPlot.SaveImage(FileNameString, ImageFormat.Bmp)
             End If
-            If ImageSaveWindow.FileName.EndsWith("emf") Then
+            If ImageSaveWindow.FileName.EndsWith("emf", StringComparison.OrdinalIgnoreCase) Then
                 SplineTimeSeriesPlot.SaveImage(FileNameString, ImageFormat.Emf)
             End If
-            If ImageSaveWindow.FileName.EndsWith("gif") Then
+            If ImageSaveWindow.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                 SplineTimeSeriesPlot.SaveImage(FileNameString, ImageFormat.Gif)
             End If
-            If ImageSaveWindow.FileName.EndsWith("jpg") Then
+            If ImageSaveWindow.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
                 SplineTimeSeriesPlot.SaveImage(FileNameString, ImageFormat.Jpeg)
             End If
-            If ImageSaveWindow.FileName.EndsWith("png") Then
+            If ImageSaveWindow.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
                 SplineTimeSeriesPlot.SaveImage(FileNameString, ImageFormat.Png)
             End If
-            If ImageSaveWindow.FileName.EndsWith("tif") Then
+            If ImageSaveWindow.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
                 SplineTimeSeriesPlot.SaveImage(FileNameString, ImageFormat.Tiff)
             End If
         End If
