@@ -45,6 +45,7 @@ Public Class SuperposedEpoch
                                                New Point(Me.ClientSize.Width, Me.ClientSize.Height),
                                                Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(myBrush, Me.ClientRectangle)
+        myBrush.Dispose()
     End Sub
 
     Private Sub SuperposedEpoch_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -202,6 +203,11 @@ Public Class SuperposedEpoch
             Exit Sub
         End If
 
+        'Stops a run while a numeric box still holds text that could not be read
+        If EntryError.GetError(StartRow) <> "" Or EntryError.GetError(AnalysisStartYear) <> "" Or EntryError.GetError(AnalysisEndYear) <> "" Or EntryError.GetError(LagYears) <> "" Or EntryError.GetError(Resamples) <> "" Then
+            Exit Sub
+        End If
+
         'Check for input entry issues
         If InputData = "" Then
             EntryError.SetError(InputFile, "Required input dataset missing.")
@@ -289,6 +295,7 @@ Public Class SuperposedEpoch
         ' Disabled until RunWorkerCompleted, because RunWorkerAsync throws if the worker is
         ' already busy.
         RunButton.Enabled = False
+        SetInputsEnabled(False)
         OutputSEA.Text = ""
         BackgroundRun.RunWorkerAsync()
 
@@ -478,9 +485,10 @@ Public Class SuperposedEpoch
         PrintLine(1, "Year" & Chr(9) & "P-Value")
 
         'Open R output file and print to the output data file.
+        Dim SuperposedEpoch_ROut As StreamReader = Nothing
         Try
             SuperposedEpoch_ROutput = DendroTools_RWorkingDirectory & "\SuperposedEpoch_ROut.txt"
-            Dim SuperposedEpoch_ROut As New StreamReader(SuperposedEpoch_ROutput)
+            SuperposedEpoch_ROut = New StreamReader(SuperposedEpoch_ROutput)
             ' Skips the first three lines of the R output. Each later line is expected to be a lag
             ' and a p-value separated by a tab.
             SuperposedEpoch_ROut.ReadLine()
@@ -510,6 +518,7 @@ Public Class SuperposedEpoch
         Catch ex As Exception
             MsgBox("Error reading output from R: " & ex.Message & vbCrLf & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the " & Chr(34) & "Current Version Status" & Chr(34) & " link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             SuperposedEpoch_Exception = 1
+            If SuperposedEpoch_ROut IsNot Nothing Then SuperposedEpoch_ROut.Close()
             FileClose(1)
             Exit Sub
         End Try
@@ -536,6 +545,11 @@ Public Class SuperposedEpoch
 
     Private Sub BackgroundRun_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then
+            MsgBox("Error running the analysis: " & e.Error.Message, MsgBoxStyle.Critical, "Dendro Tools")
+            SuperposedEpoch_Exception = 1
+        End If
+
         Select Case SuperposedEpoch_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"
@@ -557,9 +571,22 @@ Public Class SuperposedEpoch
         End Select
 
         RunButton.Enabled = True
+        SetInputsEnabled(True)
         ' Reset so that the next run starts from an empty bar.
         RunProgress.Value = 0
 
+    End Sub
+
+    Private Sub SetInputsEnabled(ByVal Value As Boolean)
+        InputFileBrowse.Enabled = Value
+        OutputFileBrowse.Enabled = Value
+        StartRow.Enabled = Value
+        EventYears.Enabled = Value
+        OutputHeader.Enabled = Value
+        AnalysisStartYear.Enabled = Value
+        AnalysisEndYear.Enabled = Value
+        LagYears.Enabled = Value
+        Resamples.Enabled = Value
     End Sub
 
     Private Sub SuperposedEpoch_Closed(sender As Object, e As EventArgs) Handles Me.Closed
