@@ -15,6 +15,7 @@ Public Class TransformMonth
         MyBase.OnPaint(e)
         Dim BackgroundBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New System.Drawing.Point(0, 0), New System.Drawing.Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(BackgroundBrush, Me.ClientRectangle)
+        BackgroundBrush.Dispose()
     End Sub
 
     Private Sub TransformMonth_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -96,6 +97,10 @@ Public Class TransformMonth
 
         If StartRow.Text = "" Then
             EntryError.SetError(StartRow, "Required input data information missing.")
+            Exit Sub
+        End If
+
+        If EntryError.GetError(StartRow) <> "" Then
             Exit Sub
         End If
 
