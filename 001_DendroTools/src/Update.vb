@@ -14,8 +14,9 @@ Public Class Update
         MyBase.OnPaint(e)
         ' Diagonal gradient from DimGray at the top-left to Black at the bottom-right of the
         ' client area, drawn behind the transparent labels.
-        Dim brush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
-        e.Graphics.FillRectangle(brush, Me.ClientRectangle)
+        Using brush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
+            e.Graphics.FillRectangle(brush, Me.ClientRectangle)
+        End Using
     End Sub
     '
     Private Sub Update_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -52,19 +53,21 @@ Public Class Update
         ' Set before the download so that a failed check leaves "NA" on screen.
         LatestVersion_Label.Text = "Latest Version:  NA"
         '
-        Dim web As New WebClient()
+        Using web As New WebClient()
         web.Headers.Add("user-agent", "Mozilla/5.0 (Windows NT 6.3; rv:36.0) Gecko/20100101 Firefox/36.0")
         Try
 
             ' OpenRead runs on the UI thread, so the window stops responding until the server
             ' answers or the request fails.
-            Dim stream As Stream = web.OpenRead("http://www.treeringlab.example/programs/dendrotools/version.dat")
-            Dim reader As New StreamReader(stream)
+            Using stream As Stream = web.OpenRead("http://www.treeringlab.example/programs/dendrotools/version.dat")
+            Using reader As New StreamReader(stream)
             ' Only the first line of the file is read. An empty file gives Nothing, which VB
             ' compares as an empty string.
             DendroToolsLatestVersion = reader.ReadLine
             stream.Close()
             reader.Close()
+            End Using
+            End Using
         Catch ex As Exception
             MsgBox("Dendro Tools is unable to connect to treeringlab.example.  This could be because:  1) your firewall is not allowing the file ""DendroTools.exe"" to access the Internet, 2) treeringlab.example is temporarily unavailable, or 3) your computer is not connected to the Internet.  Check your Internet connection and any firewall and try again or try again in a few hours.", MsgBoxStyle.Critical, "Dendro Tools")
             UpdateInfo_Label.ForeColor = Color.Yellow
@@ -72,6 +75,7 @@ Public Class Update
             ' Leaves both links hidden, so no update is offered after a failed check.
             Exit Sub
         End Try
+        End Using
         '
         ' Determine if there is an update
         '
