@@ -20,13 +20,14 @@ Public Class Main
 
         ' Diagonal gradient from DimGray at the top left to Black at the bottom right, filling the
         ' whole client area.
-        Dim linGrBrush As LinearGradientBrush = New LinearGradientBrush( _
+        Using linGrBrush As LinearGradientBrush = New LinearGradientBrush( _
            New Point(0, 0), _
            New Point(Me.ClientSize.Width, Me.ClientSize.Height), _
            Color.DimGray, _
            Color.Black)
 
         e.Graphics.FillRectangle(linGrBrush, Me.ClientRectangle)
+        End Using
     End Sub
 
     Private Sub Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
