@@ -35,9 +35,8 @@ Public Class Main
         'Description: window load procedure.
 
         'OBTAIN DENDROTOOLS DEFAULT SETTINGS
-        DendroTools_Directory = Directory.GetCurrentDirectory()  'Root directory
-        ' Built from the current directory, not the executable's folder. The help file must sit
-        ' beside settings.dat.
+        DendroTools_Directory = Application.StartupPath  'Root directory
+        ' Built from the executable's folder. The help file must sit beside settings.dat.
         DendroTools_UsersGuide = DendroTools_Directory & "\DendroToolsUG.chm" 'Default guide file location
         DendroTools_RWorkingDirectory = "C:\DendroToolsR"  'Default R working directory
 
@@ -46,7 +45,7 @@ Public Class Main
 
         'READ THE SETTINGS FILE
         'CHECK IF RSCRIPT EXISTS IN THE SETTINGS FILE
-        FileOpen(1, "settings.dat", OpenMode.Input)
+        FileOpen(1, DendroTools_Directory & "\settings.dat", OpenMode.Input)
         Dim SettingsString As String
         SettingsString = LineInput(1) 'Read in one line from the open file.
         Select Case SettingsString
@@ -123,7 +122,7 @@ Public Class Main
             'Do not continue
         Else
             'OPEN THE SETTINGS FILE TO SAVE NEW SCRIPT LOCATION INTO IT
-            FileOpen(1, "settings.dat", OpenMode.Output)
+            FileOpen(1, DendroTools_Directory & "\settings.dat", OpenMode.Output)
             PrintLine(1, RScriptFileLocation)
 
             ' The radio buttons share one group box, so at most one format line is written.
