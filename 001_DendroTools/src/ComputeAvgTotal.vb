@@ -55,6 +55,7 @@ Public Class ComputeAvgTotal
         ' labels have transparent backgrounds so it shows through.
         Dim linGradBrush As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.DimGray, Color.Black)
         e.Graphics.FillRectangle(linGradBrush, Me.ClientRectangle)
+        linGradBrush.Dispose()
 
     End Sub
 

@@ -22,6 +22,7 @@ Public Class ExtractGHCNDaily
             Drawing.Color.DimGray, Drawing.Color.Black)
 
         e.Graphics.FillRectangle(GradientColors, Me.ClientRectangle)
+        GradientColors.Dispose()
     End Sub
 
     Private Sub ExtractGHCNDaily_Load(sender As Object, e As EventArgs) Handles MyBase.Load
