@@ -157,23 +157,23 @@ Public Class PCAFigEigen
         If SaveTimeChart.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim filename As String = SaveTimeChart.FileName
             ' The image format follows the ending of the file name, not the filter chosen. The
-            ' match is case-sensitive.
-            If SaveTimeChart.FileName.EndsWith("bmp") Then
+            ' match ignores case.
+            If SaveTimeChart.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                 EigenPlot.SaveImage(filename, ImageFormat.Bmp)
             End If
-            If SaveTimeChart.FileName.EndsWith("emf") Then
+            If SaveTimeChart.FileName.EndsWith("emf", StringComparison.OrdinalIgnoreCase) Then
                 EigenPlot.SaveImage(filename, ImageFormat.Emf)
             End If
-            If SaveTimeChart.FileName.EndsWith("gif") Then
+            If SaveTimeChart.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                 EigenPlot.SaveImage(filename, ImageFormat.Gif)
             End If
-            If SaveTimeChart.FileName.EndsWith("jpg") Then
+            If SaveTimeChart.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
                 EigenPlot.SaveImage(filename, ImageFormat.Jpeg)
             End If
-            If SaveTimeChart.FileName.EndsWith("png") Then
+            If SaveTimeChart.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
                 EigenPlot.SaveImage(filename, ImageFormat.Png)
             End If
-            If SaveTimeChart.FileName.EndsWith("tif") Then
+            If SaveTimeChart.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
                 EigenPlot.SaveImage(filename, ImageFormat.Tiff)
             End If
         End If

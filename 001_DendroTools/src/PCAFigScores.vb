@@ -259,29 +259,29 @@ Public Class PCAFigScores
         If (FileSaveDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
             SaveName = FileSaveDialog.FileName
 
-            ' The format is chosen from the end of the file name, with case-sensitive matching. A
+            ' The format is chosen from the end of the file name, ignoring case. A
             ' name ending in anything else writes no file.
-            If FileSaveDialog.FileName.EndsWith("bmp") Then
+            If FileSaveDialog.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                 ScoresPlot.SaveImage(SaveName, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
 
-            If FileSaveDialog.FileName.EndsWith("emf") Then
+            If FileSaveDialog.FileName.EndsWith("emf", StringComparison.OrdinalIgnoreCase) Then
                 ScoresPlot.SaveImage(SaveName, System.Drawing.Imaging.ImageFormat.Emf)
             End If
 
-            If FileSaveDialog.FileName.EndsWith("gif") Then
+            If FileSaveDialog.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                 ScoresPlot.SaveImage(SaveName, System.Drawing.Imaging.ImageFormat.Gif)
             End If
 
-            If FileSaveDialog.FileName.EndsWith("jpg") Then
+            If FileSaveDialog.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
                 ScoresPlot.SaveImage(SaveName, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
 
-            If FileSaveDialog.FileName.EndsWith("png") Then
+            If FileSaveDialog.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
                 ScoresPlot.SaveImage(SaveName, System.Drawing.Imaging.ImageFormat.Png)
             End If
 
-            If FileSaveDialog.FileName.EndsWith("tif") Then
+            If FileSaveDialog.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
                 ScoresPlot.SaveImage(SaveName, System.Drawing.Imaging.ImageFormat.Tiff)
             End If
         End If

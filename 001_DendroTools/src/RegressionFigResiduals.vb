@@ -230,24 +230,24 @@ Public Class RegressionFigResiduals
 		SaveFileDialogBox.FilterIndex = ImageDefault
 		If (SaveFileDialogBox.ShowDialog() = Windows.Forms.DialogResult.OK) Then
 			CurrentFilename = SaveFileDialogBox.FileName
-			' The format comes only from the lowercase suffix. A name ending in any other suffix
+			' The format comes only from the suffix, in any case. A name ending in any other suffix
 			' writes no file.
-			If SaveFileDialogBox.FileName.EndsWith("bmp") Then
+			If SaveFileDialogBox.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
 				ResidualPlot.SaveImage(CurrentFilename, Imaging.ImageFormat.Bmp)
 			End If
-			If SaveFileDialogBox.FileName.EndsWith("emf") Then
+			If SaveFileDialogBox.FileName.EndsWith("emf", StringComparison.OrdinalIgnoreCase) Then
 				ResidualPlot.SaveImage(CurrentFilename, Imaging.ImageFormat.Emf)
 			End If
-			If SaveFileDialogBox.FileName.EndsWith("gif") Then
+			If SaveFileDialogBox.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
 				ResidualPlot.SaveImage(CurrentFilename, Imaging.ImageFormat.Gif)
 			End If
-			If SaveFileDialogBox.FileName.EndsWith("jpg") Then
+			If SaveFileDialogBox.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
 				ResidualPlot.SaveImage(CurrentFilename, Imaging.ImageFormat.Jpeg)
 			End If
-			If SaveFileDialogBox.FileName.EndsWith("png") Then
+			If SaveFileDialogBox.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
 				ResidualPlot.SaveImage(CurrentFilename, Imaging.ImageFormat.Png)
 			End If
-			If SaveFileDialogBox.FileName.EndsWith("tif") Then
+			If SaveFileDialogBox.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
 				ResidualPlot.SaveImage(CurrentFilename, Imaging.ImageFormat.Tiff)
 			End If
 		End If

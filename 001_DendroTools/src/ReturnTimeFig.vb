@@ -159,29 +159,29 @@ Public Class ReturnTimeFig
         If SaveAsDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             FilePath = SaveAsDialog.FileName
 
-            ' The format follows the file name's ending, matched case-sensitively, not the filter
+            ' The format follows the file name's ending, matched ignoring case, not the filter
             ' chosen in the dialog.
-            If SaveAsDialog.FileName.EndsWith("bmp") Then
+            If SaveAsDialog.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                 ProbPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
 
-            If SaveAsDialog.FileName.EndsWith("emf") Then
+            If SaveAsDialog.FileName.EndsWith("emf", StringComparison.OrdinalIgnoreCase) Then
                 ProbPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Emf)
             End If
 
-            If SaveAsDialog.FileName.EndsWith("gif") Then
+            If SaveAsDialog.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                 ProbPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Gif)
             End If
 
-            If SaveAsDialog.FileName.EndsWith("jpg") Then
+            If SaveAsDialog.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
                 ProbPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
 
-            If SaveAsDialog.FileName.EndsWith("png") Then
+            If SaveAsDialog.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
                 ProbPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Png)
             End If
 
-            If SaveAsDialog.FileName.EndsWith("tif") Then
+            If SaveAsDialog.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
                 ProbPlot.SaveImage(FilePath, System.Drawing.Imaging.ImageFormat.Tiff)
             End If
 
