@@ -1022,6 +1022,7 @@ Public Class ComputeAvgTotal
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then ComputeAvgTotal_Exception = 1
         Select Case ComputeAvgTotal_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"

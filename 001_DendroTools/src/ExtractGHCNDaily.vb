@@ -564,6 +564,7 @@ Public Class ExtractGHCNDaily
     End Sub
 
     Private Sub BackgroundRun_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then ExtractGHCNDaily_Exception = 1
         Select Case ExtractGHCNDaily_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"

@@ -430,6 +430,7 @@ Public Class ExtractGHCNMonthly
     End Sub
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then ExtractGHCNMonthly_Exception = 1
         Select Case ExtractGHCNMonthly_Exception
             Case Is = 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"

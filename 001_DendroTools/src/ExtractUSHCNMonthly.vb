@@ -346,6 +346,7 @@ Public Class ExtractUSHCNMonthly
         RunProgress.Value = e.ProgressPercentage
     End Sub
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then ExtractUSHCNMonthly_Exception = 1
         Select Case (ExtractUSHCNMonthly_Exception)
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"

@@ -22,6 +22,7 @@ Partial Public Class Regression
 
         ' Outcome codes are 0 success, 1 failure and 2 no predictors; any other value leaves the
         ' status and buttons unchanged.
+        If e.Error IsNot Nothing Then Regression_Exception = 1
         Select Case Regression_Exception
             Case 0 'no exceptions
                 StatusLabel.Text = "Status:  Run Completed Successfully"

@@ -457,6 +457,7 @@ Public Class ReturnTime
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
         Dim ReturnTimeFigInit As ReturnTimeFig
 
+        If e.Error IsNot Nothing Then ReturnTime_Exception = 1
         Select Case ReturnTime_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"

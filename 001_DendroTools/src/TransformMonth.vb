@@ -240,6 +240,7 @@ Public Class TransformMonth
 
     Private Sub BackgroundRun_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then TransformMonth_Exception = 1
         Select Case TransformMonth_Exception
             Case 0
                 StatusLabel.Text = "Status:  Run Completed Successfully"
