@@ -150,6 +150,7 @@ Public Class ComputeAdjLW
             EntryError.SetError(LatewoodStartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(LatewoodStartRow) <> "" Then Exit Sub
         If OutputData = "" Then
             EntryError.SetError(OutputFile, "Output dataset missing.")
             Exit Sub

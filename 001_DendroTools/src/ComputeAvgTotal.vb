@@ -396,11 +396,13 @@ Public Class ComputeAvgTotal
             EntryError.SetError(StartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StartRow) <> "" Then Exit Sub
 
         If DataColumn.Text = "" Then
             EntryError.SetError(DataColumn, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(DataColumn) <> "" Then Exit Sub
 
         If ComputeMonth.Checked = True Then
             If Not CheckJan.Checked And Not CheckFeb.Checked And Not CheckMar.Checked And Not CheckApr.Checked And Not CheckMay.Checked And Not CheckJun.Checked And Not CheckJul.Checked And Not CheckAug.Checked And Not CheckSep.Checked And Not CheckOct.Checked And Not CheckNov.Checked And Not CheckDec.Checked Then

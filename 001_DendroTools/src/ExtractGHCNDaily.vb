@@ -92,12 +92,11 @@ Public Class ExtractGHCNDaily
             Exit Sub
         End If
 
-        ' Only emptiness is checked here. The run uses whatever value InputDataStartRow last
-        ' parsed from this box.
         If StartRow.Text = "" Then
             EntryError.SetError(Me.StartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StartRow) <> "" Then Exit Sub
 
         If OutputData = "" Then
             EntryError.SetError(Me.OutputFile, "Output dataset missing.")

@@ -116,10 +116,12 @@ Public Class ExtractGHCNMonthly
             EntryError.SetError(StartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StartRow) <> "" Then Exit Sub
         If StationNumber.Text = "" Then
             EntryError.SetError(StationNumber, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StationNumber) <> "" Then Exit Sub
         If OutputData = "" Then
             EntryError.SetError(OutputFile, "Output dataset missing.")
             Exit Sub

@@ -203,22 +203,27 @@ Public Class PCA
             EntryError.SetError(InputStartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(InputStartRow) <> "" Then Exit Sub
         If InputStartYear.Text = "" Then
             EntryError.SetError(InputStartYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(InputStartYear) <> "" Then Exit Sub
         If InputEndYear.Text = "" Then
             EntryError.SetError(InputEndYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(InputEndYear) <> "" Then Exit Sub
         If InputVariables.Text = "" Then
             EntryError.SetError(InputVariables, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(InputVariables) <> "" Then Exit Sub
         If RotationVarimax.Checked = True AndAlso NumberPCs.Text = "" Then
             EntryError.SetError(NumberPCs, "Required input data information missing.")
             Exit Sub
         End If
+        If RotationVarimax.Checked = True AndAlso EntryError.GetError(NumberPCs) <> "" Then Exit Sub
         If PCA_OutputData = "" Then
             EntryError.SetError(OutputFile, "Output dataset missing.")
             Exit Sub

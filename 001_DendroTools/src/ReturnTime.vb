@@ -207,6 +207,7 @@ Public Class ReturnTime
             EntryError.SetError(OutputHeader, "Required output header information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(StartRow) <> "" OrElse EntryError.GetError(DataColumn) <> "" OrElse EntryError.GetError(StartYearEntry) <> "" OrElse EntryError.GetError(EndYearEntry) <> "" OrElse EntryError.GetError(CriticalValueEntry) <> "" OrElse EntryError.GetError(NYearEntry) <> "" Then Exit Sub
 
         'Then check for other input errors.
         Try

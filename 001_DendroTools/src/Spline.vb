@@ -151,6 +151,7 @@ Public Class Spline
             EntryError.SetError(NYearSplines, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(NYearSplines) <> "" Then Exit Sub
 
 
         ' Each line of the box is one spline length. An empty line, such as one left by a trailing
