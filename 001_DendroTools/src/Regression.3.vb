@@ -25,19 +25,23 @@ Partial Public Class Regression
             EntryError.SetError(PredictorStartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(PredictorStartRow) <> "" Then Exit Sub
         If InputVariables.Text = "" Then
             EntryError.SetError(InputVariables, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(InputVariables) <> "" Then Exit Sub
         If PredictorPrewhiten.Checked = True Then
             If PredictorPrewhitenStartYear.Text = "" Then
                 EntryError.SetError(PredictorPrewhitenStartYear, "Required input data information missing.")
                 Exit Sub
             End If
+            If EntryError.GetError(PredictorPrewhitenStartYear) <> "" Then Exit Sub
             If PredictorPrewhitenEndYear.Text = "" Then
                 EntryError.SetError(PredictorPrewhitenEndYear, "Required input data information missing.")
                 Exit Sub
             End If
+            If EntryError.GetError(PredictorPrewhitenEndYear) <> "" Then Exit Sub
         End If
         If PredictorLeadLag.Checked = True Then
             ' With lead/lag on, at least one of the eleven offsets, from lead 5 through lag 5,
@@ -55,15 +59,18 @@ Partial Public Class Regression
             EntryError.SetError(PredictandStartRow, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(PredictandStartRow) <> "" Then Exit Sub
         If PredictandPrewhiten.Checked = True Then
             If PredictandPrewhitenStartYear.Text = "" Then
                 EntryError.SetError(PredictandPrewhitenStartYear, "Required input data information missing.")
                 Exit Sub
             End If
+            If EntryError.GetError(PredictandPrewhitenStartYear) <> "" Then Exit Sub
             If PredictandPrewhitenEndYear.Text = "" Then
                 EntryError.SetError(PredictandPrewhitenEndYear, "Required input data information missing.")
                 Exit Sub
             End If
+            If EntryError.GetError(PredictandPrewhitenEndYear) <> "" Then Exit Sub
         End If
 
         ' The output path is read from Regression_OutputData, but the error is shown on the
@@ -87,17 +94,21 @@ Partial Public Class Regression
             EntryError.SetError(CalStartYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(CalStartYear) <> "" Then Exit Sub
         If CalEndYear.Text = "" Then
             EntryError.SetError(CalEndYear, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(CalEndYear) <> "" Then Exit Sub
         ' -99 means "no verification".
         If VerStartYear.Text = "" Then
             Regression_VerificationStart = -99
         End If
+        If EntryError.GetError(VerStartYear) <> "" Then Exit Sub
         If VerEndYear.Text = "" Then
             Regression_VerificationEnd = -99
         End If
+        If EntryError.GetError(VerEndYear) <> "" Then Exit Sub
         If PerformPCR.Checked = True Then
             ' Only cutoff choices 1 to 3 need a number. Any other selection runs PCR without one.
             If (EigenCutoff.SelectedIndex = 1 Or EigenCutoff.SelectedIndex = 2 Or EigenCutoff.SelectedIndex = 3) And EigenCutoffNumber.Text = "" Then
@@ -105,12 +116,14 @@ Partial Public Class Regression
                 EntryError.SetError(EigenCutoffNumber, "Required input data information missing.")
                 Exit Sub
             End If
+            If (EigenCutoff.SelectedIndex = 1 Or EigenCutoff.SelectedIndex = 2 Or EigenCutoff.SelectedIndex = 3) And EntryError.GetError(EigenCutoffNumber) <> "" Then Exit Sub
         End If
         If PerformScreening.Checked = True Then
             If ScreeningCriterion.Text = "" Then
                 EntryError.SetError(ScreeningCriterion, "Required input data information missing.")
                 Exit Sub
             End If
+            If EntryError.GetError(ScreeningCriterion) <> "" Then Exit Sub
 
         End If
 
