@@ -53,7 +53,7 @@ Public Class ComputeAdjLW
         Dim EarlywoodInputFileDialog As New OpenFileDialog
         EarlywoodInputFileDialog.Title = "Select Earlywood Input Data File"
         EarlywoodInputFileDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If EarlywoodInputFile.Text <> "" Then EarlywoodInputFileDialog.InitialDirectory = EarlywoodInputData
+        If EarlywoodInputFile.Text <> "" Then EarlywoodInputFileDialog.InitialDirectory = Path.GetDirectoryName(EarlywoodInputData)
         If EarlywoodInputFileDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             EarlywoodInputData = EarlywoodInputFileDialog.FileName
             EarlywoodInputFile.Text = EarlywoodInputData
@@ -84,7 +84,7 @@ Public Class ComputeAdjLW
         Dim LatewoodInputFileDialog As New OpenFileDialog
         LatewoodInputFileDialog.Title = "Select Latewood Input Data File"
         LatewoodInputFileDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If LatewoodInputFile.Text <> "" Then LatewoodInputFileDialog.InitialDirectory = LatewoodInputData
+        If LatewoodInputFile.Text <> "" Then LatewoodInputFileDialog.InitialDirectory = Path.GetDirectoryName(LatewoodInputData)
         If LatewoodInputFileDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             LatewoodInputData = LatewoodInputFileDialog.FileName
             LatewoodInputFile.Text = LatewoodInputData
@@ -111,7 +111,7 @@ Public Class ComputeAdjLW
         Dim OutputFileDialog As New SaveFileDialog
         OutputFileDialog.Title = "Select Location and Enter Name for Output Data File"
         OutputFileDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFile.Text <> "" Then OutputFileDialog.InitialDirectory = OutputData
+        If OutputFile.Text <> "" Then OutputFileDialog.InitialDirectory = Path.GetDirectoryName(OutputData)
         If OutputFileDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             OutputData = OutputFileDialog.FileName
             OutputFile.Text = OutputData

@@ -77,7 +77,7 @@ Public Class ComputeAvgTotal
         InputBrowse.Title = "Select Input Data File"
         InputBrowse.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If InputFile.Text <> "" Then
-            InputBrowse.InitialDirectory = InputData
+            InputBrowse.InitialDirectory = Path.GetDirectoryName(InputData)
         End If
 
 
@@ -366,7 +366,7 @@ Public Class ComputeAvgTotal
         OutputBrowse.Title = "Select Location and Enter Name for Output Data File"
         OutputBrowse.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If OutputFile.Text <> "" Then
-            OutputBrowse.InitialDirectory = OutputData
+            OutputBrowse.InitialDirectory = Path.GetDirectoryName(OutputData)
         End If
 
         If OutputBrowse.ShowDialog() = Windows.Forms.DialogResult.OK Then

@@ -57,7 +57,7 @@ Public Class ContingencyTable
         InputDataBrowse.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If InputFile.Text <> "" Then
-            InputDataBrowse.InitialDirectory = InputData
+            InputDataBrowse.InitialDirectory = Path.GetDirectoryName(InputData)
         End If
 
         If InputDataBrowse.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -124,7 +124,7 @@ Public Class ContingencyTable
         OutputDataBrowse.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If OutputFile.Text <> "" Then
-            OutputDataBrowse.InitialDirectory = OutputData
+            OutputDataBrowse.InitialDirectory = Path.GetDirectoryName(OutputData)
         End If
 
         If OutputDataBrowse.ShowDialog = Windows.Forms.DialogResult.OK Then

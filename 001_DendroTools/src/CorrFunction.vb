@@ -57,7 +57,7 @@ Public Class CorrFunction
         OpenFileDialogBox.Title = "Select Predictor Data File"
         OpenFileDialogBox.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If PredictorInputFile.Text <> "" Then
-            OpenFileDialogBox.InitialDirectory = PredictorData
+            OpenFileDialogBox.InitialDirectory = IO.Path.GetDirectoryName(PredictorData)
         End If
         If OpenFileDialogBox.ShowDialog() = Windows.Forms.DialogResult.OK Then
             PredictorData = OpenFileDialogBox.FileName
@@ -250,7 +250,7 @@ Public Class CorrFunction
         OpenFileDialogBox.Title = "Select Predictand Data File"
         OpenFileDialogBox.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If PredictandInputFile.Text <> "" Then
-            OpenFileDialogBox.InitialDirectory = PredictandData
+            OpenFileDialogBox.InitialDirectory = IO.Path.GetDirectoryName(PredictandData)
         End If
         If OpenFileDialogBox.ShowDialog() = Windows.Forms.DialogResult.OK Then
             PredictandData = OpenFileDialogBox.FileName
@@ -276,7 +276,7 @@ Public Class CorrFunction
         SaveFileDialogBox.Title = "Select Location and Enter Name for Output Data File"
         SaveFileDialogBox.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If OutputFile.Text <> "" Then
-            SaveFileDialogBox.InitialDirectory = CorrFunction_OutputData
+            SaveFileDialogBox.InitialDirectory = IO.Path.GetDirectoryName(CorrFunction_OutputData)
         End If
         If SaveFileDialogBox.ShowDialog() = Windows.Forms.DialogResult.OK Then
             CorrFunction_OutputData = SaveFileDialogBox.FileName

@@ -120,7 +120,7 @@ Public Class CorrMatrix
         Dim OutputFileDialog As New SaveFileDialog
         OutputFileDialog.Title = "Select Location and Enter Name for Output Data File"
         OutputFileDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFile.Text <> "" Then OutputFileDialog.InitialDirectory = OutputData
+        If OutputFile.Text <> "" Then OutputFileDialog.InitialDirectory = Path.GetDirectoryName(OutputData)
         If OutputFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             OutputData = OutputFileDialog.FileName
             OutputFile.Text = OutputData

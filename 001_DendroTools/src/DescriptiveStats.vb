@@ -173,7 +173,7 @@ Public Class DescriptiveStats
 
         ' Utilize the last-used Output directory as the initial directory in the save dialog...
         If OutputFile.Text <> "" Then
-            OpenDialog.InitialDirectory = OutputData
+            OpenDialog.InitialDirectory = Path.GetDirectoryName(OutputData)
         End If
 
         If OpenDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then

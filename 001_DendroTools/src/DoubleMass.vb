@@ -43,7 +43,7 @@ Public Class DoubleMass
 
         OpenFileDialog1.Title = "Select Input Data File"
         OpenFileDialog1.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If Not InputFile.Text = "" Then OpenFileDialog1.InitialDirectory = InputData
+        If Not InputFile.Text = "" Then OpenFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(InputData)
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             InputData = OpenFileDialog1.FileName
             InputFile.Text = InputData
@@ -110,7 +110,7 @@ Public Class DoubleMass
 
         SaveFileDialog1.Title = "Select Location and Enter Name for Output Data File"
         SaveFileDialog1.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If Not OutputFile.Text = "" Then SaveFileDialog1.InitialDirectory = DoubleMass_OutputData
+        If Not OutputFile.Text = "" Then SaveFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(DoubleMass_OutputData)
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             DoubleMass_OutputData = SaveFileDialog1.FileName
             OutputFile.Text = DoubleMass_OutputData

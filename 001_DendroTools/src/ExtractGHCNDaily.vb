@@ -42,7 +42,7 @@ Public Class ExtractGHCNDaily
         Dim InputDataBrowse As New OpenFileDialog
         InputDataBrowse.Title = "Select Input Data File"
         InputDataBrowse.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If InputFile.Text <> "" Then InputDataBrowse.InitialDirectory = InputData
+        If InputFile.Text <> "" Then InputDataBrowse.InitialDirectory = Path.GetDirectoryName(InputData)
 
         If InputDataBrowse.ShowDialog() = Windows.Forms.DialogResult.OK Then
             InputData = InputDataBrowse.FileName
@@ -70,7 +70,7 @@ Public Class ExtractGHCNDaily
         Dim OutputDataBrowse As New SaveFileDialog
         OutputDataBrowse.Title = ("Select Location and Enter Name for Output Data File")
         OutputDataBrowse.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFile.Text <> "" Then OutputDataBrowse.InitialDirectory = OutputData
+        If OutputFile.Text <> "" Then OutputDataBrowse.InitialDirectory = Path.GetDirectoryName(OutputData)
 
         If OutputDataBrowse.ShowDialog() = Windows.Forms.DialogResult.OK Then
             OutputData = OutputDataBrowse.FileName

@@ -37,7 +37,7 @@ Public Class ExtractGHCNMonthly
         Dim InputFileSelect As New OpenFileDialog
         InputFileSelect.Title = "Select Input File"
         InputFileSelect.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If InputFile.Text <> "" Then InputFileSelect.InitialDirectory = InputData
+        If InputFile.Text <> "" Then InputFileSelect.InitialDirectory = IO.Path.GetDirectoryName(InputData)
         If InputFileSelect.ShowDialog() = Windows.Forms.DialogResult.OK Then
             InputData = InputFileSelect.FileName
             InputFile.Text = InputData
@@ -94,7 +94,7 @@ Public Class ExtractGHCNMonthly
         Dim OutputFileSelect As New SaveFileDialog
         OutputFileSelect.Title = "Select Location and Enter Name for Output File"
         OutputFileSelect.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFile.Text <> "" Then OutputFileSelect.InitialDirectory = OutputData
+        If OutputFile.Text <> "" Then OutputFileSelect.InitialDirectory = IO.Path.GetDirectoryName(OutputData)
         If OutputFileSelect.ShowDialog() = Windows.Forms.DialogResult.OK Then
             OutputData = OutputFileSelect.FileName
             OutputFile.Text = OutputData

@@ -37,9 +37,9 @@ Public Class ExtractUSHCNMonthly
         With OpenFileDialog1
             .Title = "Select Input File"
             .Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-            ' InitialDirectory is given the full path of the last file chosen.
+            ' InitialDirectory is given the folder of the last file chosen.
             If InputFile.Text <> "" Then
-                .InitialDirectory = InputData
+                .InitialDirectory = IO.Path.GetDirectoryName(InputData)
             End If
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 InputData = .FileName
@@ -96,7 +96,7 @@ Public Class ExtractUSHCNMonthly
             .Title = "Select Location and Enter Name for Output File"
             .Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
             If OutputFile.Text <> "" Then
-                .InitialDirectory = OutputData
+                .InitialDirectory = IO.Path.GetDirectoryName(OutputData)
             End If
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 OutputData = .FileName

@@ -36,7 +36,7 @@ Public Class GapCheckFill
         InputBrowseFile.Title = "Select Input Data File"
         InputBrowseFile.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If InputFile.Text <> "" Then
-            InputBrowseFile.InitialDirectory = InputData
+            InputBrowseFile.InitialDirectory = IO.Path.GetDirectoryName(InputData)
         End If
         If (InputBrowseFile.ShowDialog() = DialogResult.OK) Then
             InputData = InputBrowseFile.FileName
@@ -77,7 +77,7 @@ Public Class GapCheckFill
         OutputBrowseFile.Title = "Select Location and Enter Name for Output Data File"
         OutputBrowseFile.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If OutputFile.Text <> "" Then
-            OutputBrowseFile.InitialDirectory = OutputData
+            OutputBrowseFile.InitialDirectory = IO.Path.GetDirectoryName(OutputData)
         End If
         If (OutputBrowseFile.ShowDialog() = DialogResult.OK) Then
             OutputData = OutputBrowseFile.FileName

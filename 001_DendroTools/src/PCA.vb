@@ -48,7 +48,7 @@ Public Class PCA
         Dim InputFileDialog As New OpenFileDialog
         InputFileDialog.Title = "Select Input Data File"
         InputFileDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If InputFile.Text <> "" Then InputFileDialog.InitialDirectory = InputData
+        If InputFile.Text <> "" Then InputFileDialog.InitialDirectory = Path.GetDirectoryName(InputData)
 
         'show the dialog box
         If InputFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -142,7 +142,7 @@ Public Class PCA
         Dim OutputFileDialog As New SaveFileDialog
         OutputFileDialog.Title = "Select Location and Enter Name for Output Data File"
         OutputFileDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFile.Text <> "" Then OutputFileDialog.InitialDirectory = PCA_OutputData
+        If OutputFile.Text <> "" Then OutputFileDialog.InitialDirectory = Path.GetDirectoryName(PCA_OutputData)
 
         'show the dialog box
         If OutputFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then

@@ -46,10 +46,10 @@ Partial Public Class Regression
         Dim PredictorFS As New OpenFileDialog
         PredictorFS.Title = "Select Predictor Data File"
         PredictorFS.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        ' InitialDirectory is given the previous file's full path, and only when the box already
+        ' InitialDirectory is given the previous file's folder, and only when the box already
         ' holds a path, so the first dialog opens at the dialog's default location.
         If PredictorInputFile.Text <> "" Then
-            PredictorFS.InitialDirectory = PredictorData
+            PredictorFS.InitialDirectory = Path.GetDirectoryName(PredictorData)
         End If
         If PredictorFS.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             PredictorData = PredictorFS.FileName
@@ -347,7 +347,7 @@ Partial Public Class Regression
         PredictandFS.Title = "Select Predictand Data File"
         PredictandFS.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If PredictandInputFile.Text <> "" Then
-            PredictandFS.InitialDirectory = PredictandData
+            PredictandFS.InitialDirectory = Path.GetDirectoryName(PredictandData)
         End If
         If PredictandFS.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             PredictandData = PredictandFS.FileName
@@ -437,7 +437,7 @@ Partial Public Class Regression
         If OutputFile.Text <> "" Then
             ' As for the input files, the previous output path is used only when the box is not
             ' empty.
-            RegressionOutputFS.InitialDirectory = Regression_OutputData
+            RegressionOutputFS.InitialDirectory = Path.GetDirectoryName(Regression_OutputData)
         End If
         If RegressionOutputFS.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             Regression_OutputData = RegressionOutputFS.FileName

@@ -56,7 +56,7 @@ Public Class ReturnTime
         InputDataDialog.Title = "Select Input Data File"
         InputDataDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         ' The dialog starts from the previous choice only after a file has been picked.
-        If InputFile.Text = "" Then Else InputDataDialog.InitialDirectory = InputData
+        If InputFile.Text = "" Then Else InputDataDialog.InitialDirectory = IO.Path.GetDirectoryName(InputData)
         ResultInput = InputDataDialog.ShowDialog()
         If (ResultInput = Windows.Forms.DialogResult.OK) Then
 
@@ -155,7 +155,7 @@ Public Class ReturnTime
         'Select the output file (remember that everything must be lower case)
         ReturnTime_OutputDataDialog.Title = "Select Location and Enter Name for Output Data File"
         ReturnTime_OutputDataDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFile.Text = "" Then Else ReturnTime_OutputDataDialog.InitialDirectory = ReturnTime_OutputData
+        If OutputFile.Text = "" Then Else ReturnTime_OutputDataDialog.InitialDirectory = IO.Path.GetDirectoryName(ReturnTime_OutputData)
         ResultOutput = ReturnTime_OutputDataDialog.ShowDialog()
         If (ResultOutput = Windows.Forms.DialogResult.OK) Then
 

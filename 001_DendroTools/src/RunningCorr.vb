@@ -42,7 +42,7 @@ Public Class RunningCorr
         Dim input As New OpenFileDialog
         input.Title = "Select Input Data File"
         input.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If InputFile.Text <> "" Then input.InitialDirectory = InputData
+        If InputFile.Text <> "" Then input.InitialDirectory = IO.Path.GetDirectoryName(InputData)
 
         If input.ShowDialog() = Windows.Forms.DialogResult.OK Then
             InputData = input.FileName
@@ -74,7 +74,7 @@ Public Class RunningCorr
         Dim output As New SaveFileDialog
         output.Title = "Select Location and Enter Name for Output Data File"
         output.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFile.Text <> "" Then output.InitialDirectory = RunningCorr_OutputData
+        If OutputFile.Text <> "" Then output.InitialDirectory = IO.Path.GetDirectoryName(RunningCorr_OutputData)
 
         If output.ShowDialog = Windows.Forms.DialogResult.OK Then
             RunningCorr_OutputData = output.FileName

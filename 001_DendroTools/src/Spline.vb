@@ -37,7 +37,7 @@ Public Class Spline
 
         If InputFile.Text <> "" Then
 
-            InputFileBrowse_OpenFile.InitialDirectory = InputData
+            InputFileBrowse_OpenFile.InitialDirectory = Path.GetDirectoryName(InputData)
 
         End If
         If InputFileBrowse_OpenFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -101,7 +101,7 @@ Public Class Spline
 
         If OutputFile.Text <> "" Then
 
-            OutputFileBrowse_OpenFile.InitialDirectory = Spline_OutputData
+            OutputFileBrowse_OpenFile.InitialDirectory = Path.GetDirectoryName(Spline_OutputData)
 
         End If
         If OutputFileBrowse_OpenFile.ShowDialog() = Windows.Forms.DialogResult.OK Then

@@ -67,7 +67,7 @@ Public Class SuperposedEpoch
         Dim FileBrowser As New OpenFileDialog()
         FileBrowser.Title = "Select Input Data File"
         FileBrowser.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If Not InputFile.Text = "" Then FileBrowser.InitialDirectory = InputData
+        If Not InputFile.Text = "" Then FileBrowser.InitialDirectory = Path.GetDirectoryName(InputData)
         If FileBrowser.ShowDialog() = Windows.Forms.DialogResult.OK Then
             InputData = FileBrowser.FileName
             InputFile.Text = InputData
@@ -111,7 +111,7 @@ Public Class SuperposedEpoch
         Dim FileBrowser As New SaveFileDialog()
         FileBrowser.Title = "Select Location and Enter Name for Output Data File"
         FileBrowser.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If Not OutputFile.Text = "" Then FileBrowser.InitialDirectory = OutputData
+        If Not OutputFile.Text = "" Then FileBrowser.InitialDirectory = Path.GetDirectoryName(OutputData)
         If FileBrowser.ShowDialog() = Windows.Forms.DialogResult.OK Then
             OutputData = FileBrowser.FileName
             OutputFile.Text = OutputData

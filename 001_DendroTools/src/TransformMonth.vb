@@ -33,7 +33,7 @@ Public Class TransformMonth
         InputFileSelect.Title = "Select Input Data File"
         InputFileSelect.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If InputFile.Text <> "" Then
-            InputFileSelect.InitialDirectory = InputData
+            InputFileSelect.InitialDirectory = Path.GetDirectoryName(InputData)
         End If
         If InputFileSelect.ShowDialog = Windows.Forms.DialogResult.OK Then
             InputData = InputFileSelect.FileName
@@ -68,7 +68,7 @@ Public Class TransformMonth
         OutputFileSelect.Title = "Select Location and Enter Name for Output Data File"
         OutputFileSelect.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If OutputFile.Text <> "" Then
-            OutputFileSelect.InitialDirectory = OutputData
+            OutputFileSelect.InitialDirectory = Path.GetDirectoryName(OutputData)
         End If
         If OutputFileSelect.ShowDialog = Windows.Forms.DialogResult.OK Then
             OutputData = OutputFileSelect.FileName()
