@@ -517,6 +517,7 @@ Partial Public Class Regression
 
         'Create output data file
         temp = VarFuncMod.Regression_OutputData.LastIndexOf(".")
+        If temp = -1 Then temp = VarFuncMod.Regression_OutputData.Length
         OutputDataStats = VarFuncMod.Regression_OutputData.Insert(temp, " Statistics")
         outputString2 = OutputDataHeader + " Statistics"
 
