@@ -554,9 +554,10 @@ Public Class PCA
         End Try
 
         'Loadings 
+        Dim PCA_OutputLoadings As StreamReader = Nothing
         Try
             PCA_ROutputLoadings = DendroTools_RWorkingDirectory & "\PCA_ROutLoadings.txt"
-            Dim PCA_OutputLoadings As StreamReader = New StreamReader(PCA_ROutputLoadings)
+            PCA_OutputLoadings = New StreamReader(PCA_ROutputLoadings)
             LongestLabel = 0
             For Var = 0 To VarNames.Length - 2
                 If VarNames(Var).Length > LongestLabel Then
@@ -595,6 +596,7 @@ Public Class PCA
             End While
             PCA_OutputLoadings.Close()
         Catch ex As Exception
+            If PCA_OutputLoadings IsNot Nothing Then PCA_OutputLoadings.Close()
             MsgBox("Error reading loadings output from R: " & ex.Message & vbCrLf & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle), "Dendro Tools")
             PCA_Exception = 1
             FileClose(1)
@@ -604,9 +606,10 @@ Public Class PCA
         End Try
 
         'Scores
+        Dim PCA_OutputScores As StreamReader = Nothing
         Try
             PCA_ROutputScores = DendroTools_RWorkingDirectory & "\PCA_ROutScores.txt"
-            Dim PCA_OutputScores As StreamReader = New StreamReader(PCA_ROutputScores)
+            PCA_OutputScores = New StreamReader(PCA_ROutputScores)
             InputLine = PCA_OutputScores.ReadLine()
             ' Only the header line gets a Year column label. Data lines are copied unchanged.
             DataLabels = "Year" & vbTab & InputLine
@@ -619,6 +622,7 @@ Public Class PCA
             End While
             PCA_OutputScores.Close()
         Catch ex As Exception
+            If PCA_OutputScores IsNot Nothing Then PCA_OutputScores.Close()
             MsgBox("Error reading scores output from R: " & ex.Message & vbCrLf & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle), "Dendro Tools")
             PCA_Exception = 1
             FileClose(1)

@@ -23,8 +23,9 @@ Public Class PCAFigLoadings
 
         Dim NumColumns As Integer
 
+        Dim ImportData As StreamReader = Nothing
         Try
-            Dim ImportData As New StreamReader(PCA_OutputData)
+            ImportData = New StreamReader(PCA_OutputData)
 
             Dim line As String
 
@@ -50,6 +51,7 @@ Public Class PCAFigLoadings
             ImportData.Close()
 
         Catch ex As Exception
+            If ImportData IsNot Nothing Then ImportData.Close()
             MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
             Me.Close()
             Exit Sub

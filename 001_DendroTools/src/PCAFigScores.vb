@@ -28,8 +28,9 @@ Public Class PCAFigScores
         Dim Counter As Integer
         Dim PCCounter As Integer
 
+        Dim OutputDataReader As StreamReader = Nothing
         Try
-            Dim OutputDataReader As New StreamReader(PCA_OutputData)
+            OutputDataReader = New StreamReader(PCA_OutputData)
 
 
             For Counter = 1 To 3
@@ -49,6 +50,7 @@ Public Class PCAFigScores
             OutputDataReader.Close()
 
         Catch ex As Exception
+            If OutputDataReader IsNot Nothing Then OutputDataReader.Close()
             MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
             Me.Close()
             Exit Sub

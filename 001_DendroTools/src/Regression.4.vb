@@ -725,6 +725,7 @@ Partial Public Class Regression
                 BackgroundRun.ReportProgress(percentBack)
 
             Catch ex As Exception
+                If dat IsNot Nothing Then dat.Close()
                 MsgBox("Error reading autoregressive modeling output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
                 Regression_Exception = 1
                 FileClose(1)
@@ -786,6 +787,7 @@ Partial Public Class Regression
                 BackgroundRun.ReportProgress(percentBack)
 
             Catch ex As Exception
+                If dat IsNot Nothing Then dat.Close()
                 MsgBox("Error reading whitened variables output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
                 Regression_Exception = 1
                 FileClose(1)
@@ -1277,6 +1279,8 @@ Partial Public Class Regression
 
                 End If
             Catch ex As Exception
+                If dat2 IsNot Nothing Then dat2.Close()
+                If dataFile IsNot Nothing Then dataFile.Close()
                 MsgBox("Error reading screening data output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
                 Regression_Exception = 1
                 FileClose(1)
@@ -1576,6 +1580,7 @@ Partial Public Class Regression
                 dat.Close()
 
             Catch ex As Exception
+                If dat IsNot Nothing Then dat.Close()
                 MsgBox("Error reading principal component eigenvalue output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
                 Regression_Exception = 1
                 FileClose(1)
@@ -1637,6 +1642,7 @@ Partial Public Class Regression
                 dat.Close()
 
             Catch ex As Exception
+                If dat IsNot Nothing Then dat.Close()
                 MsgBox("Error reading principal component scores output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
                 Regression_Exception = 1
                 FileClose(1)
@@ -1838,6 +1844,7 @@ Partial Public Class Regression
                 dat2.Close()
 
             Catch ex As Exception
+                If dat2 IsNot Nothing Then dat2.Close()
                 MsgBox("Error reading regression model selection output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
                 Regression_Exception = 1
                 FileClose(1)
@@ -2061,6 +2068,7 @@ Partial Public Class Regression
             dat2.Close()
 
         Catch ex As Exception
+            If dat2 IsNot Nothing Then dat2.Close()
             MsgBox("Error reading regression modeling output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             Regression_Exception = 1
             FileClose(1)
@@ -2110,6 +2118,7 @@ Partial Public Class Regression
             Loop
             dat.Close()
         Catch ex As Exception
+            If dat IsNot Nothing Then dat.Close()
             MsgBox("Error reading residuals output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             Regression_Exception = 1
             FileClose(1)
@@ -2148,6 +2157,7 @@ Partial Public Class Regression
             dat2.Close()
 
         Catch ex As Exception
+            If dat2 IsNot Nothing Then dat2.Close()
             MsgBox("Error reading reconstruction output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             Regression_Exception = 1
             FileClose(1)
@@ -2420,6 +2430,7 @@ Partial Public Class Regression
                 dataFile.Close()
 
             Catch ex As Exception
+                If dataFile IsNot Nothing Then dataFile.Close()
                 MsgBox("Error reading regression modeling output on rereddened data from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
                 Regression_Exception = 1
                 FileClose(1)
@@ -2460,6 +2471,7 @@ Partial Public Class Regression
             dataFile.Close()
 
         Catch ex As Exception
+            If dataFile IsNot Nothing Then dataFile.Close()
             MsgBox("Error reading final reconstruction output from R: " & ex.Message & vbNewLine & "This could be a bug in the R script written for Dendro Tools.  Restart Dendro Tools and try again.  If you continue to receive this message, please report the error.  See the ""Current Version Status"" link on Dendro Tools' Home Page for details.", MsgBoxStyle.Critical, "Dendro Tools")
             Regression_Exception = 1
             FileClose(1)

@@ -29,8 +29,9 @@ Public Class SplineFig
         Dim TempString() As String
         DendroToolsHelp.HelpNamespace = DendroTools_UsersGuide
         CustomLabelsSet = 0
+        Dim DataFile As StreamReader = Nothing
         Try
-            Dim DataFile As New StreamReader(Spline_OutputData)
+            DataFile = New StreamReader(Spline_OutputData)
             LineData = DataFile.ReadLine
             Header = LineData
             LineData = DataFile.ReadLine
@@ -50,6 +51,7 @@ Public Class SplineFig
             Next
             DataFile.Close()
         Catch ex As Exception
+            If DataFile IsNot Nothing Then DataFile.Close()
             MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
             Me.Close()
             ' Exiting here skips the selection below, and with it the first draw.
