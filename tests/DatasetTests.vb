@@ -87,6 +87,12 @@ Public Class DatasetTests
             Assert.Equal("Status:  Run Completed Successfully...Number of Gaps = 2", Run.Run(Form))
             Assert.Equal({Tabbed("1950", "1", "2", "2.5"), Tabbed("1950", "1", "3", "-99"), Tabbed("1950", "1", "4", "-99"), Tabbed("1950", "1", "5", "3.5")}, Output(Run.Path("filled.txt")).Skip(2).Take(4))
 
+            ' A day given twice is written twice and fills nothing.
+            File.WriteAllLines(Run.Path("twice.txt"), File.ReadAllLines(Run.Data("gap_daily.txt")).Take(3).Concat(File.ReadAllLines(Run.Path("gap_daily.txt")).Skip(2)))
+            Run.Choose(Form.InputFileBrowse, Run.Path("twice.txt"))
+            Assert.Equal("Status:  Run Completed Successfully...Number of Gaps = 2", Run.Run(Form))
+            Assert.Equal({Tabbed("1950", "1", "2", "2.5"), Tabbed("1950", "1", "2", "2.5"), Tabbed("1950", "1", "3", "-99")}, Output(Run.Path("filled.txt")).Skip(2).Take(3))
+
             Form.Format2.Checked = True
             Run.Choose(Form.InputFileBrowse, Run.Data("gap_monthly.txt"))
             Assert.Equal("Status:  Run Completed Successfully...Number of Gaps = 2", Run.Run(Form))

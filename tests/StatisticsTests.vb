@@ -30,6 +30,12 @@ Public Class StatisticsTests
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Lines = File.ReadAllLines(Run.Path("adjusted.txt"))
             Assert.Equal({Tabbed(1951, -2.0625), Tabbed(1962, 0.3125)}, {Lines(5), Lines(16)})
+
+            ' Latewood that skips 1956 has the same first and last years but would pair its
+            ' values with the wrong earlywood years.
+            File.WriteAllLines(Run.Path("latewood.txt"), File.ReadAllLines(Run.Path("latewood.txt")).Where(Function(Line) Not Line.StartsWith("1956")))
+            Assert.Equal("Status:  Run Failed", Run.Run(Form))
+            Assert.Contains("different numbers of years", Run.Messages.Last())
         End Using
     End Sub
 
@@ -102,6 +108,20 @@ Public Class StatisticsTests
             Assert.Equal(Tabbed("A", 0, 0.7576, 0.6574), Block("Pearson P-Values")(1))
             Assert.Equal(Tabbed("A", 1, 0.1416), String.Join(vbTab, Block("Spearman Correlations")(1).Split(vbTab).Take(3)))
             Assert.Equal(Tabbed("Var", "A", "B", "C"), Block("Kendall P-Values")(0))
+
+            ' Years past the end of the data add no rows of zeros.
+            Form.EndYear.Text = "1970"
+            Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
+            Lines = File.ReadAllLines(Run.Path("matrix.txt"))
+            Assert.Equal(Tabbed("A", 1, 0.0998, 0.1431), Block("Pearson Correlations")(1))
+
+            ' A year that is not a number is refused, not replaced by the last one read.
+            File.Delete(Run.Path("matrix.txt"))
+            Form.StartYear.Text = "1955x"
+            Form.RunButton.PerformClick()
+            Run.Pump()
+            Assert.True(Form.RunButton.Enabled)
+            Assert.False(File.Exists(Run.Path("matrix.txt")))
         End Using
     End Sub
 
@@ -121,6 +141,12 @@ Public Class StatisticsTests
             Dim Lines As String() = File.ReadAllLines(Run.Path("stats.txt"))
             Dim First As Integer = Array.IndexOf(Lines, Tabbed("Variable:", "A"))
             Assert.Equal({Tabbed("Minimum:", 1), Tabbed("25th Pct:", 2.75), Tabbed("Mean:", "", 4.33), Tabbed("Median:", "", 4.5), Tabbed("75th Pct:", 5.25), Tabbed("Maximum:", 9), Tabbed("Std Dev:", 2.53), Tabbed("Variance:", 6.42)}, Lines.Skip(First + 1).Take(8))
+
+            ' Years past the end of the data add no zeros to the statistics.
+            Form.EndYear.Text = "1970"
+            Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
+            Lines = File.ReadAllLines(Run.Path("stats.txt"))
+            Assert.Equal({Tabbed("Minimum:", 1), Tabbed("25th Pct:", 2.75)}, Lines.Skip(First + 1).Take(2))
         End Using
     End Sub
 
