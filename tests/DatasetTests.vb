@@ -88,7 +88,8 @@ Public Class DatasetTests
             Assert.Equal({Tabbed("1950", "1", "2", "2.5"), Tabbed("1950", "1", "3", "-99"), Tabbed("1950", "1", "4", "-99"), Tabbed("1950", "1", "5", "3.5")}, Output(Run.Path("filled.txt")).Skip(2).Take(4))
 
             ' A day given twice is written twice and fills nothing.
-            File.WriteAllLines(Run.Path("twice.txt"), File.ReadAllLines(Run.Data("gap_daily.txt")).Take(3).Concat(File.ReadAllLines(Run.Path("gap_daily.txt")).Skip(2)))
+            Dim Days As String() = File.ReadAllLines(Run.Data("gap_daily.txt"))
+            File.WriteAllLines(Run.Path("twice.txt"), Days.Take(3).Concat(Days.Skip(2)))
             Run.Choose(Form.InputFileBrowse, Run.Path("twice.txt"))
             Assert.Equal("Status:  Run Completed Successfully...Number of Gaps = 2", Run.Run(Form))
             Assert.Equal({Tabbed("1950", "1", "2", "2.5"), Tabbed("1950", "1", "2", "2.5"), Tabbed("1950", "1", "3", "-99")}, Output(Run.Path("filled.txt")).Skip(2).Take(3))

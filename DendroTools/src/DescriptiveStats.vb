@@ -429,7 +429,7 @@ Public Class DescriptiveStats
         DataRow = 0
         ' Writes one line per stored row, taking stored rows in the order they were
         ' read.
-        For LineItem = InputDataStartYear To InputDataStartYear + StoredRows - 1
+        For LineItem = 1 To StoredRows
             For VariableColumn = 1 To InputVariables
                 If VariableColumn = 1 Then
                     LocalString = CStr(LocalData(DataRow, VariableColumn))
