@@ -278,6 +278,7 @@ Public Class CorrFunctionFig
         Dim ImageStream As New MemoryStream()
         Dim RetrievedImage As Bitmap
         CorrelationPlot.SaveImage(ImageStream, System.Drawing.Imaging.ImageFormat.Bmp)
+        ImageStream.Position = 0
         RetrievedImage = New Bitmap(ImageStream)
         System.Windows.Forms.Clipboard.SetDataObject(RetrievedImage)
     End Sub

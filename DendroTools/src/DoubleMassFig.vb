@@ -184,6 +184,7 @@ Public Class DoubleMassFig
         Dim Temporary_MemoryStream As New System.IO.MemoryStream
 
         DoubleMassPlot.SaveImage(Temporary_MemoryStream, System.Drawing.Imaging.ImageFormat.Bmp)
+        Temporary_MemoryStream.Position = 0
 
         Temporary_Bitmap = New Bitmap(Temporary_MemoryStream)
         System.Windows.Forms.Clipboard.SetDataObject(Temporary_Bitmap)

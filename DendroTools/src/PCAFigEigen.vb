@@ -144,6 +144,7 @@ Public Class PCAFigEigen
         ' The chart is rendered to an in-memory BMP and then wrapped in a Bitmap for the
         ' clipboard.
         EigenPlot.SaveImage(myStream, ImageFormat.Bmp)
+        myStream.Position = 0
         Dim MyBitMap As System.Drawing.Bitmap = New Bitmap(myStream)
         Clipboard.SetDataObject(MyBitMap)
     End Sub

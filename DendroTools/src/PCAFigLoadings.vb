@@ -164,6 +164,7 @@ Public Class PCAFigLoadings
         ' The Bitmap is built from the stream, which is left open because GDI+ may read from it
         ' for the bitmap's lifetime.
         LoadingsPlot.SaveImage(ms, System.Drawing.Imaging.ImageFormat.Bmp)
+        ms.Position = 0
         bmp = New Bitmap(ms)
         Clipboard.SetDataObject(bmp)
 

@@ -246,6 +246,7 @@ Public Class PCAFigScores
         Dim MyStream As New System.IO.MemoryStream()
 
         ScoresPlot.SaveImage(MyStream, Imaging.ImageFormat.Bmp)
+        MyStream.Position = 0
         tempBitmap = New System.Drawing.Bitmap(MyStream)
         System.Windows.Forms.Clipboard.SetDataObject(tempBitmap)
     End Sub

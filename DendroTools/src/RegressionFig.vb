@@ -380,6 +380,7 @@ Public Class RegressionFig
         ' used.
         Dim MemStream As New System.IO.MemoryStream
         RegressionPlot.SaveImage(MemStream, System.Drawing.Imaging.ImageFormat.Bmp)
+        MemStream.Position = 0
         TempBitmap = New Bitmap(MemStream)
         Clipboard.SetDataObject(TempBitmap)
     End Sub

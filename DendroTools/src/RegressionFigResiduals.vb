@@ -214,6 +214,7 @@ Public Class RegressionFigResiduals
 		'Copy residual figure as bitmap into Windows Clipboard for subsequent pasting into other programs.
 		Dim TempMemoryStream As New MemoryStream()
 		ResidualPlot.SaveImage(TempMemoryStream, Imaging.ImageFormat.Bmp)
+		TempMemoryStream.Position = 0
 		' GDI+ needs the source stream to stay open for as long as the bitmap is used.
 		Dim b As New Bitmap(TempMemoryStream)
 		Clipboard.SetDataObject(b)

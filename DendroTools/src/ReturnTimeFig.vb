@@ -144,6 +144,7 @@ Public Class ReturnTimeFig
     Private Sub CopyBitmapButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CopyBitmapButton.Click
         Dim ms As New IO.MemoryStream
         ProbPlot.SaveImage(ms, System.Drawing.Imaging.ImageFormat.Bmp)
+        ms.Position = 0
         Dim bmp As New Bitmap(ms)
         Clipboard.SetDataObject(bmp)
     End Sub

@@ -238,6 +238,7 @@ Public Class RunningCorrFig
         ' A Bitmap built from a stream reads from it for its whole lifetime, so the stream is left
         ' open.
         RunningCorrPlot.SaveImage(stream, System.Drawing.Imaging.ImageFormat.Bmp)
+        stream.Position = 0
         map = New Bitmap(stream)
         Clipboard.SetDataObject(CType(map, Object))
     End Sub

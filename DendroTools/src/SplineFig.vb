@@ -244,6 +244,7 @@ Public Class SplineFig
     Private Sub CopyBitmapButton_Click(sender As Object, e As EventArgs) Handles CopyBitmapButton.Click
         Dim BMStream As New MemoryStream()
         SplineTimeSeriesPlot.SaveImage(BMStream, ImageFormat.Bmp)
+        BMStream.Position = 0
         ' The Bitmap reads from BMStream, so the stream is left open.
         Dim CopyBM As New Bitmap(BMStream)
         Clipboard.SetDataObject(CopyBM)
