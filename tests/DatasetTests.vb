@@ -170,9 +170,10 @@ Public Class DatasetTests
             Form.OutputHeader.Text = "Floods"
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
             Dim Lines As String() = Output(Run.Path("return.txt"))
-            Assert.Equal("Return Interval:" & vbTab & vbTab & "10 years", Lines(4))
-            Assert.Equal(Tabbed("Probability In Any Year:", "0.1"), Lines(5))
-            Assert.Equal({Tabbed("1", "0.1"), Tabbed("2", "0.19"), Tabbed("3", "0.271")}, Lines.Skip(8))
+            ' 9 of the 99 years reach 91, so the interval is 100 / 9 years.
+            Assert.Equal("Return Interval:" & vbTab & vbTab & "11.1 years", Lines(4))
+            Assert.Equal(Tabbed("Probability In Any Year:", "0.09"), Lines(5))
+            Assert.Equal({Tabbed("1", "0.09"), Tabbed("2", "0.1719"), Tabbed("3", "0.2464")}, Lines.Skip(8))
 
             Dim Figure As ReturnTimeFig = Application.OpenForms.OfType(Of ReturnTimeFig).Single()
             Run.Choose(Figure.SaveAsButton, Run.Path("return.bmp"))

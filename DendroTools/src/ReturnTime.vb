@@ -377,7 +377,7 @@ Public Class ReturnTime
                 Array.Sort(Data_i)
         End Select
 
-        NValue = 1
+        NValue = 0
 
         ' The sort makes this count correct: once one value fails the test, every later value
         ' fails too, so the loop can stop. Values equal to the critical value are counted in both
@@ -399,9 +399,9 @@ Public Class ReturnTime
             End Select
         Next
 
-        ' NValue starts at 1, so it is the qualifying count plus one and is never zero. For
-        ' example, 99 years read with 9 at or above the critical value gives NValue = 10, a return
-        ' interval of 100 / 10 = 10 years and a yearly probability of 0.1.
+        ' NValue is the qualifying count. For example, 99 years read with 9 at or above the
+        ' critical value give a return interval of 100 / 9 = 11.1 years and a yearly probability of
+        ' 0.09. With none, the interval is infinite and the probability 0.
         ReturnInterval = (JMax + 1) / NValue
         ProbInterval = 1 / ReturnInterval
 
