@@ -81,8 +81,11 @@ Public Class RegressionTests
             Dim Form As Regression = Model(Run)
             Form.InputVariables.Text = "1"
             Form.PerformScreening.Checked = False
+            ' A name without an extension, as the output dialog gives under All Files, keeps the
+            ' dot in the folder's name.
+            Regression_OutputData = Run.Path("results.2026/model")
             Assert.Equal("Status:  Run Completed Successfully", Run.Run(Form))
-            Dim Stats As String() = File.ReadAllLines(Run.Path("results.2026/model Statistics.txt"))
+            Dim Stats As String() = File.ReadAllLines(Run.Path("results.2026/model Statistics"))
             Assert.DoesNotContain("Screening of Predictors", Stats)
             Assert.Contains("Modeling Type:" & vbTab & vbTab & "Simple Linear", Stats)
             Assert.Equal(2, Estimate(Stats, "X1 Coefficient (X1):"), 1)

@@ -431,10 +431,9 @@ Public Class PCA
 
         'Show the R Output
         'Input Data File - Initialize an output data file for the loadings and scores
-        FileLocationMark = PCA_OutputData.LastIndexOf(".")
-        If FileLocationMark = -1 Then FileLocationMark = PCA_OutputData.Length
+        FileLocationMark = PCA_OutputData.Length - System.IO.Path.GetExtension(PCA_OutputData).Length
 
-        ' The tag is inserted before the last dot of the whole path. For example, results.txt
+        ' The tag is inserted before the file name's extension, if any. For example, results.txt
         ' gives "results Loadings.txt" and "results Scores.txt".
         PCA_OutputDataLoadings = PCA_OutputData.Insert(FileLocationMark, " Loadings")
         OutputHeaderLoadings = OutputDataHeader & " Loadings"

@@ -516,8 +516,7 @@ Partial Public Class Regression
         BackgroundRun.ReportProgress(percentBack)
 
         'Create output data file
-        temp = VarFuncMod.Regression_OutputData.LastIndexOf(".")
-        If temp = -1 Then temp = VarFuncMod.Regression_OutputData.Length
+        temp = VarFuncMod.Regression_OutputData.Length - System.IO.Path.GetExtension(VarFuncMod.Regression_OutputData).Length
         OutputDataStats = VarFuncMod.Regression_OutputData.Insert(temp, " Statistics")
         outputString2 = OutputDataHeader + " Statistics"
 
