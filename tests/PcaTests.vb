@@ -39,6 +39,12 @@ Public Class PcaTests
             For Each Figure As Form In {Application.OpenForms.OfType(Of PCAFigEigen).Single(), Application.OpenForms.OfType(Of PCAFigLoadings).Single(), Application.OpenForms.OfType(Of PCAFigScores).Single()}
                 Assert.Equal(Drawing.Imaging.ImageFormat.Png, Run.SaveFigure(Figure))
             Next
+            ' Choosing another component in figures whose files no longer read is reported twice.
+            File.WriteAllLines(Run.Path("pca Loadings.txt"), Enumerable.Repeat("x", 6))
+            File.WriteAllLines(Run.Path("pca Scores.txt"), Enumerable.Repeat("x", 6))
+            Application.OpenForms.OfType(Of PCAFigLoadings).Single().PCSelect.SelectedIndex = 1
+            Application.OpenForms.OfType(Of PCAFigScores).Single().PCSelect.SelectedIndex = 1
+            Assert.Equal(2, Run.Messages.Where(Function(Message) Message.StartsWith("Unable to read the output data file.")).Count())
         End Using
     End Sub
 

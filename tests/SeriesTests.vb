@@ -105,7 +105,12 @@ Public Class SeriesTests
             Assert.Equal("p = 0.2887", Lines(8 + 12 + 2).Split(vbTab)(2))
             Form.Button_Plot.PerformClick()
             Run.Pump()
-            Assert.Equal(Drawing.Imaging.ImageFormat.Png, Run.SaveFigure(Application.OpenForms.OfType(Of CorrFunctionFig).Single()))
+            Dim Figure As CorrFunctionFig = Application.OpenForms.OfType(Of CorrFunctionFig).Single()
+            Assert.Equal(Drawing.Imaging.ImageFormat.Png, Run.SaveFigure(Figure))
+            ' A redraw from an output file that no longer reads is reported.
+            File.WriteAllLines(Run.Path("function.txt"), Enumerable.Repeat("x", 6))
+            Figure.VariableSelect.SelectedIndex = -1
+            Assert.Contains(Run.Messages, Function(Message) Message.StartsWith("Unable to read the output data file."))
         End Using
     End Sub
 
@@ -125,7 +130,11 @@ Public Class SeriesTests
             Dim Rows = File.ReadAllLines(Run.Path("spline.txt")).Skip(5).Select(Function(Line) Line.Split(vbTab)).Where(Function(Row) CInt(Row(0)) > 1700 AndAlso CInt(Row(0)) < 1900).ToArray()
             Assert.Equal(0.5, Rows.Max(Function(Row) CDbl(Row(2))), 2)
             Assert.True(Rows.Max(Function(Row) Math.Abs(CDbl(Row(3)))) < 0.01)
-            Assert.Equal(Drawing.Imaging.ImageFormat.Png, Run.SaveFigure(Application.OpenForms.OfType(Of SplineFig).Single()))
+            Dim Figure As SplineFig = Application.OpenForms.OfType(Of SplineFig).Single()
+            Assert.Equal(Drawing.Imaging.ImageFormat.Png, Run.SaveFigure(Figure))
+            File.WriteAllLines(Run.Path("spline.txt"), Enumerable.Repeat("x", 6))
+            Figure.SplineSelect.SelectedIndex = 1
+            Assert.Contains(Run.Messages, Function(Message) Message.StartsWith("Unable to read the output data file."))
         End Using
     End Sub
 

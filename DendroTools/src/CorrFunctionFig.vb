@@ -189,50 +189,57 @@ Public Class CorrFunctionFig
         Dim Parts() As String
         Dim ZeroLineValue(23) As Integer
 
-        Dim FullSR As New StreamReader(CorrFunction_OutputData)
+        Dim FullSR As StreamReader = Nothing
 
         Dim i As Integer
         Dim Line As String
-        ' Skips the two header lines and the start-year and end-year lines, which Load already
-        ' read.
-        For i = 0 To 3
-            Line = FullSR.ReadLine()
-        Next
+        Try
+            FullSR = New StreamReader(CorrFunction_OutputData)
+            ' Skips the two header lines and the start-year and end-year lines, which Load already
+            ' read.
+            For i = 0 To 3
+                Line = FullSR.ReadLine()
+            Next
 
-        Do While FullSR.Peek <> -1
+            Do While FullSR.Peek <> -1
 
-            'read in the target variable
-            Line = FullSR.ReadLine
-            Line = FullSR.ReadLine()
-            Parts = Line.Split(vbTab)
-            VariableName = Parts(1)
-
-            'if the current target variable is equal to the selected one, then
-            'import the correlations and the significance limits
-            If VariableSelect.SelectedItem = VariableName Then
-                ' Two lines sit between the name and the first month, so both paths consume 26
-                ' lines per block.
+                'read in the target variable
                 Line = FullSR.ReadLine
                 Line = FullSR.ReadLine()
-                For i = 0 To 23
-                    Line = FullSR.ReadLine
-                    Parts = Line.Split(vbTab)
-                    StationCorr(i) = (Parts(1))
-                    ' The limit is the fourth field; the lower curve is its mirror below zero.
-                    SignificanceLimit(i) = (Parts(3))
-                    NegSignificanceLimit(i) = SignificanceLimit(i) * -1
-                    ZeroLineValue(i) = 0
-                Next i
-            Else
-                ' Skips this block's 26 remaining lines.
-                For i = 1 To 26
-                    Line = FullSR.ReadLine
-                Next i
-            End If
+                Parts = Line.Split(vbTab)
+                VariableName = Parts(1)
 
-        Loop
+                'if the current target variable is equal to the selected one, then
+                'import the correlations and the significance limits
+                If VariableSelect.SelectedItem = VariableName Then
+                    ' Two lines sit between the name and the first month, so both paths consume 26
+                    ' lines per block.
+                    Line = FullSR.ReadLine
+                    Line = FullSR.ReadLine()
+                    For i = 0 To 23
+                        Line = FullSR.ReadLine
+                        Parts = Line.Split(vbTab)
+                        StationCorr(i) = (Parts(1))
+                        ' The limit is the fourth field; the lower curve is its mirror below zero.
+                        SignificanceLimit(i) = (Parts(3))
+                        NegSignificanceLimit(i) = SignificanceLimit(i) * -1
+                        ZeroLineValue(i) = 0
+                    Next i
+                Else
+                    ' Skips this block's 26 remaining lines.
+                    For i = 1 To 26
+                        Line = FullSR.ReadLine
+                    Next i
+                End If
 
-        FullSR.Close()
+            Loop
+
+            FullSR.Close()
+        Catch ex As Exception
+            If FullSR IsNot Nothing Then FullSR.Close()
+            MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
+            Exit Sub
+        End Try
 
         'Title
         CorrelationPlot.Titles(0).Text = VariableSelect.SelectedItem & vbCrLf & StartYear & " - " & EndYear

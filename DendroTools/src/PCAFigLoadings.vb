@@ -107,39 +107,46 @@ Public Class PCAFigLoadings
         Dim VariableNames() As String
         Dim PCx() As Double
 
-        Dim ImportData As New StreamReader(PCA_OutputDataLoadings)
+        Dim ImportData As StreamReader = Nothing
         Dim line As String
 
-        ' The first of the three header lines becomes the chart title; the other two are skipped.
-        For i = 1 To 3 Step 1
-            line = ImportData.ReadLine
-            If i = 1 Then
-                title = line
-            End If
-        Next
+        Try
+            ImportData = New StreamReader(PCA_OutputDataLoadings)
+            ' The first of the three header lines becomes the chart title; the other two are skipped.
+            For i = 1 To 3 Step 1
+                line = ImportData.ReadLine
+                If i = 1 Then
+                    title = line
+                End If
+            Next
 
-        NumLines = 0
+            NumLines = 0
 
-        Do While (ImportData.Peek() <> -1)
+            Do While (ImportData.Peek() <> -1)
 
-            Dim entry As String
+                Dim entry As String
 
-            line = ImportData.ReadLine
-            entry = line
-            field = entry.Split(vbTab)
+                line = ImportData.ReadLine
+                entry = line
+                field = entry.Split(vbTab)
 
-            ' Both arrays grow by one per line so they stay parallel for DataBindXY.
-            ReDim Preserve VariableNames(0 To NumLines)
-            ReDim Preserve PCx(0 To NumLines)
+                ' Both arrays grow by one per line so they stay parallel for DataBindXY.
+                ReDim Preserve VariableNames(0 To NumLines)
+                ReDim Preserve PCx(0 To NumLines)
 
-            VariableNames(NumLines) = field(0)
-            ' Column 0 holds the variable name and PC n sits in column n, so index 0 (PC1) reads
-            ' column 1; CDbl parses with the current culture.
-            PCx(NumLines) = CDbl(field(PCSelect.SelectedIndex + 1))
+                VariableNames(NumLines) = field(0)
+                ' Column 0 holds the variable name and PC n sits in column n, so index 0 (PC1) reads
+                ' column 1; CDbl parses with the current culture.
+                PCx(NumLines) = CDbl(field(PCSelect.SelectedIndex + 1))
 
-            NumLines = NumLines + 1
-        Loop
-        ImportData.Close()
+                NumLines = NumLines + 1
+            Loop
+            ImportData.Close()
+        Catch ex As Exception
+            If ImportData IsNot Nothing Then ImportData.Close()
+            MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
+            Exit Sub
+        End Try
 
         LoadingsPlot.Titles(0).Text = title + vbNewLine + PCSelect.SelectedItem
         LoadingsPlot.ChartAreas(0).AxisY.Title = PCSelect.SelectedItem & " Loadings"

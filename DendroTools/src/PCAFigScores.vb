@@ -98,45 +98,51 @@ Public Class PCAFigScores
         PrintButton.Enabled = False
 
 
-        ' The first line of the scores file is the chart title. The next two header lines are
-        ' skipped.
-        Dim CropRadialGrowth As New StreamReader(PCA_OutputDataScores)
+        Dim CropRadialGrowth As StreamReader = Nothing
 
         Dim MainTitle As String
         Dim LineCounter As Integer
-
-        For LineCounter = 1 To 3
-            Dim InputLine = CropRadialGrowth.ReadLine
-            If LineCounter = 1 Then
-                MainTitle = InputLine
-            End If
-        Next
-
 
         Dim InputCounter As Integer = 0
         Dim InputData() As String
         Dim AllYears() As Integer
         Dim AllScores() As Double
+        Try
+            ' The first line of the scores file is the chart title. The next two header lines are
+            ' skipped.
+            CropRadialGrowth = New StreamReader(PCA_OutputDataScores)
+            For LineCounter = 1 To 3
+                Dim InputLine = CropRadialGrowth.ReadLine
+                If LineCounter = 1 Then
+                    MainTitle = InputLine
+                End If
+            Next
 
-        Do While CropRadialGrowth.Peek <> -1
-            Dim InputLine = CropRadialGrowth.ReadLine
-            InputData = InputLine.Split(vbTab)
-            ReDim Preserve AllYears(InputCounter)
-            ReDim Preserve AllScores(InputCounter)
-            AllYears(InputCounter) = InputData(0)
-            ' Column 0 holds the year and the score for PC n sits in column n, so the combo index
-            ' is offset by one.
-            AllScores(InputCounter) = InputData(PCSelect.SelectedIndex + 1)
-            ' The range is taken from the first and last rows read, so the rows must be in
-            ' ascending year order.
-            PlotEndYear = AllYears(InputCounter)
-            If InputCounter = 0 Then
-                PlotStartYear = AllYears(InputCounter)
-            End If
-            InputCounter += 1
-        Loop
 
-        CropRadialGrowth.Close()
+            Do While CropRadialGrowth.Peek <> -1
+                Dim InputLine = CropRadialGrowth.ReadLine
+                InputData = InputLine.Split(vbTab)
+                ReDim Preserve AllYears(InputCounter)
+                ReDim Preserve AllScores(InputCounter)
+                AllYears(InputCounter) = InputData(0)
+                ' Column 0 holds the year and the score for PC n sits in column n, so the combo index
+                ' is offset by one.
+                AllScores(InputCounter) = InputData(PCSelect.SelectedIndex + 1)
+                ' The range is taken from the first and last rows read, so the rows must be in
+                ' ascending year order.
+                PlotEndYear = AllYears(InputCounter)
+                If InputCounter = 0 Then
+                    PlotStartYear = AllYears(InputCounter)
+                End If
+                InputCounter += 1
+            Loop
+
+            CropRadialGrowth.Close()
+        Catch ex As Exception
+            If CropRadialGrowth IsNot Nothing Then CropRadialGrowth.Close()
+            MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
+            Exit Sub
+        End Try
 
 
         ScoresPlot.Titles(0).Text = MainTitle + vbNewLine + PCSelect.SelectedItem

@@ -111,44 +111,51 @@ Public Class SplineFig
         PageSetupButton.Enabled = False
         PrintButton.Enabled = False
 
-        Dim DataFile As New StreamReader(Spline_OutputData)
-        ' Skip the same four lines Load read, so the next line is the column header. Both readers
-        ' depend on this layout.
-        For i = 0 To 3
-            LineData = DataFile.ReadLine
-        Next
-        LineData = DataFile.ReadLine
-        TempString = LineData.Split(vbTab)
-        ' Data rows use the same column order as this header, so the matching index picks the
-        ' spline column from every row.
-        For i = 2 To TempString.Length - 1
-            VariableName = TempString(i)
-            If SplineSelect.SelectedItem = VariableName Then
-                TempVariable = i
-            End If
-        Next
-
-        i = 0
-        While DataFile.Peek <> -1
+        Dim DataFile As StreamReader = Nothing
+        Try
+            DataFile = New StreamReader(Spline_OutputData)
+            ' Skip the same four lines Load read, so the next line is the column header. Both readers
+            ' depend on this layout.
+            For i = 0 To 3
+                LineData = DataFile.ReadLine
+            Next
             LineData = DataFile.ReadLine
             TempString = LineData.Split(vbTab)
-            ReDim Preserve YearVect(i)
-            ReDim Preserve MainSeries(i)
-            ReDim Preserve SplineSeries(i)
-            ReDim Preserve MeanSeries(i)
-            YearVect(i) = CInt(TempString(0))
-            MainSeries(i) = CDbl(TempString(1))
-            SplineSeries(i) = CDbl(TempString(TempVariable))
-            MeanSeries(i) = DataMean
-            ' The axis limits come from the first and last rows, so rows are expected in year
-            ' order.
-            PlotEndYear = YearVect(i)
-            If i = 0 Then PlotStartYear = YearVect(i)
-            i = i + 1
-        End While
-        ' SeriesLength is the last index, one less than the row count.
-        SeriesLength = i - 1
-        DataFile.Close()
+            ' Data rows use the same column order as this header, so the matching index picks the
+            ' spline column from every row.
+            For i = 2 To TempString.Length - 1
+                VariableName = TempString(i)
+                If SplineSelect.SelectedItem = VariableName Then
+                    TempVariable = i
+                End If
+            Next
+
+            i = 0
+            While DataFile.Peek <> -1
+                LineData = DataFile.ReadLine
+                TempString = LineData.Split(vbTab)
+                ReDim Preserve YearVect(i)
+                ReDim Preserve MainSeries(i)
+                ReDim Preserve SplineSeries(i)
+                ReDim Preserve MeanSeries(i)
+                YearVect(i) = CInt(TempString(0))
+                MainSeries(i) = CDbl(TempString(1))
+                SplineSeries(i) = CDbl(TempString(TempVariable))
+                MeanSeries(i) = DataMean
+                ' The axis limits come from the first and last rows, so rows are expected in year
+                ' order.
+                PlotEndYear = YearVect(i)
+                If i = 0 Then PlotStartYear = YearVect(i)
+                i = i + 1
+            End While
+            ' SeriesLength is the last index, one less than the row count.
+            SeriesLength = i - 1
+            DataFile.Close()
+        Catch ex As Exception
+            If DataFile IsNot Nothing Then DataFile.Close()
+            MsgBox("Unable to read the output data file.  Check to make certain that the file is not being used by another program.", MsgBoxStyle.Critical, "Dendro Tools")
+            Exit Sub
+        End Try
         SplineTimeSeriesPlot.Titles(0).Text = Header & vbCrLf & SplineSelect.SelectedItem & " Spline"
         SplineTimeSeriesPlot.ChartAreas(0).AxisY.Title = MainVariable
         ' Only labels this method added are counted. They are removed from the end so the
